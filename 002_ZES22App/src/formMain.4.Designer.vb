@@ -1,0 +1,66 @@
+Partial Class formMain
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents lblFan As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents lblMAC As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents lblGateway As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents lblMask As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents lblIP As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents lblUsuario As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtActivoA0VGPIO As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtActivoA5VGPIO As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtSalidaGPIO As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtEntradaGPIO As System.Windows.Forms.RadioButton
+    Friend WithEvents lblInputVumPeak As System.Windows.Forms.Label
+    Friend WithEvents lblOutputVumPeak As System.Windows.Forms.Label
+    Friend WithEvents lblVersion As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents SaveFileDialog As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents btnCargarPreset As System.Windows.Forms.Button
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents btnGuardarPreset As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents lblPrioVumPeak As System.Windows.Forms.Label
+    Friend WithEvents lbl24VState As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents numPrioSubMapRX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents nudAddr_bundlePrioRX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents chkEnableCobraNetRXPrio As System.Windows.Forms.CheckBox
+    Friend WithEvents numPrioSubMapTX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblManiobraCobranet As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents btnLocalPrioFirst As System.Windows.Forms.Button
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents checkBoost As System.Windows.Forms.CheckBox
+    Friend WithEvents checkAtenuador As System.Windows.Forms.CheckBox
+    Friend WithEvents checkPhantom As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLimiterEnable As System.Windows.Forms.CheckBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents chkTonoEnable As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFiltroEnable As System.Windows.Forms.CheckBox
+    Friend WithEvents labelNoSalidas As System.Windows.Forms.Label
+    Friend WithEvents labelNoEntradas As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents rb232 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb485 As System.Windows.Forms.RadioButton
+End Class

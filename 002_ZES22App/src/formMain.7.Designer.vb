@@ -1,0 +1,51 @@
+Partial Class formMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbOutputSlot3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbOutputSlot2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbOutputSlot1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents colCobranetInputId As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCobranetInputBundle As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCobranetInputChannel As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCobranetOutputBundle As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCobranetOutputCh As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents colCobranetOutputSubmap As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents panelCobranetIn4 As System.Windows.Forms.Panel
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtSimpleCnInChannel4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSimpleCnInBundle4 As System.Windows.Forms.TextBox
+    Friend WithEvents panelCobranetIn1 As System.Windows.Forms.Panel
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents txtSimpleCnInChannel1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSimpleCnInBundle1 As System.Windows.Forms.TextBox
+    Friend WithEvents panelCobranetIn2 As System.Windows.Forms.Panel
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents txtSimpleCnInChannel2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSimpleCnInBundle2 As System.Windows.Forms.TextBox
+    Friend WithEvents panelCobranetIn3 As System.Windows.Forms.Panel
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents txtSimpleCnInChannel3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSimpleCnInBundle3 As System.Windows.Forms.TextBox
+    Friend WithEvents labelCobranetIn1 As System.Windows.Forms.Label
+    Friend WithEvents labelCobranetIn4 As System.Windows.Forms.Label
+    Friend WithEvents labelCobranetIn3 As System.Windows.Forms.Label
+    Friend WithEvents labelCobranetIn2 As System.Windows.Forms.Label
+    Friend WithEvents panelCobranetOut1 As System.Windows.Forms.Panel
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents labelCobranetOut1 As System.Windows.Forms.Label
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents txtSimpleCnOutChannel1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSimpleCnOutBundle1 As System.Windows.Forms.TextBox
+    Friend WithEvents panelCobranetOut4 As System.Windows.Forms.Panel
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents labelCobranetOut4 As System.Windows.Forms.Label
+    Friend WithEvents Label82 As System.Windows.Forms.Label
+    Friend WithEvents txtSimpleCnOutChannel4 As System.Windows.Forms.TextBox
+    Friend WithEvents txtSimpleCnOutBundle4 As System.Windows.Forms.TextBox
+    Friend WithEvents panelCobranetOut2 As System.Windows.Forms.Panel
+End Class
