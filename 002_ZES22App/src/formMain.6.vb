@@ -216,8 +216,8 @@ Final:
                                                  advMatrixLines(4 + i - 1))
             Next
             iAnterior = modelInputsCount
-            ' Starts on the first physical input, or on rbMatrixAdvIn4 when the model has none.
-            If modelInputsCount > 0 Then rbMatrixAdvIn1.Checked = True Else rbMatrixAdvIn4.Checked = True
+            ' Starts on the first physical input, or on the first CobraNet input when the model has none.
+            If modelInputsCount > 0 Then rbMatrixAdvIn1.Checked = True Else rbMatrixAdvIn5.Checked = True
         End If
 
         ' Ens reservem el things local (a veure si va mes rapid)
