@@ -250,7 +250,7 @@ Public Class Unit
                 If(st.GotWord, &H10, 0) Or If((Settings.SysStatus And 1) <> 0, &H40, 0) Or If((Settings.SysStatus And 2) <> 0, &H80, 0)
             o = New List(Of Byte)
             W(&H2200) : W(a) : W(1) : W(a)                     ' UID, type MPS8Z, address
-            Text("1.0.0", 8) : Z(16) : W(0)                    ' firmware, RFU, tailbeat
+            Text("01.00.00", 8) : Z(16) : W(0)                 ' firmware, RFU, tailbeat
             W(0) : W(status) : W(st.OperationId) : Z(4) : Z(8) ' status word, operation, faults, RFU
             W(1 << ((a - 1) \ 8)) : B(0) : B(0)                ' zone groups, RFU, all zones
             For g As Integer = 0 To 15 : B(If(g = (a - 1) \ 8, 1 << ((a - 1) Mod 8), 0)) : Next
