@@ -38,8 +38,8 @@ Public Class FormMainLayoutTests
             Assert.Equal("Connect", f.btnConnect.Text)
             CheckApart(f)
 
-            ' Simple mode, model 2x2: each source radio has its output box to its right on the same row,
-            ' and CobraNet panels 3 and 4 sit where their labels were.
+            ' Simple mode: each source radio has its output box to its right on the same row, and for
+            ' each model the CobraNet panels sit where the labels of the missing channels were.
             Dim ins() As Label = {f.labelIN1, f.labelIN2, f.labelIN3, f.labelIN4}
             Dim outs() As Label = {f.labelPhyOut1, f.labelPhyOut2, f.labelPhyOut3, f.labelPhyOut4}
             Dim rbs() As RadioButton = {f.rbIN1, f.rbIN2, f.rbIN3, f.rbIN4}
@@ -49,11 +49,19 @@ Public Class FormMainLayoutTests
             For i As Integer = 0 To 3
                 Assert.Equal(rbs(i).Top, chks(i).Top)
                 Assert.True(ins(i).Right <= rbs(i).Left AndAlso rbs(i).Right + 20 < chks(i).Left AndAlso chks(i).Right <= outs(i).Left)
-                If i >= 2 Then
-                    Assert.Same(f.panelMatrixSimple, panIn(i).Parent)
+            Next
+            For Each inputs As Byte In {0, 4, 2}
+                Run(f, "ActualizaModelo", inputs, CByte(4 - inputs), True)
+                Run(f, "ActualizaEtiquetasES")
+                CheckApart(f)
+                For i As Integer = inputs To 3
+                    Assert.True(panIn(i).Visible AndAlso panIn(i).Parent Is f.panelMatrixSimple)
                     Assert.Equal(ins(i).Location - New Size(0, 3), panIn(i).Location)
+                Next
+                For i As Integer = 4 - inputs To 3
+                    Assert.True(panOut(i).Visible AndAlso panOut(i).Parent Is f.panelMatrixSimple)
                     Assert.Equal(outs(i).Location - New Size(0, 3), panOut(i).Location)
-                End If
+                Next
             Next
 
             ' Advanced mode: both matrix panels share one place; a route line runs from the source
