@@ -1,6 +1,6 @@
 ' Stand-in for Microsoft.VisualBasic.PowerPacks, which is not to be had here: only the shape members
-' that formMain uses. A ShapeContainer fills the panel that holds it, behind that panel's other
-' controls, and draws its lines and rectangles there; a shape redraws it when it changes.
+' that formMain uses. A ShapeContainer stays hidden and draws its lines and rectangles on the panel
+' that holds it, over its background and under its other controls; a shape redraws it when it changes.
 
 Namespace Global.Microsoft.VisualBasic.PowerPacks
 
@@ -48,7 +48,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         End Sub
 
         Protected Sub Redraw()
-            If Parent IsNot Nothing Then Parent.Invalidate()
+            If Parent IsNot Nothing Then Parent.Redraw()
         End Sub
 
         Friend MustOverride Sub Draw(ByVal g As Graphics)
@@ -160,7 +160,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Shape)
             MyBase.InsertItem(index, item)
             item.Parent = owner
-            owner.Invalidate()
+            owner.Redraw()
         End Sub
 
     End Class
@@ -172,17 +172,26 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
 
         Public Sub New()
             Shapes = New ShapeCollection(Me)
-            Dock = DockStyle.Fill
-            SetStyle(ControlStyles.SupportsTransparentBackColor Or ControlStyles.OptimizedDoubleBuffer, True)
-            BackColor = Color.Transparent
+            Visible = False
         End Sub
 
-        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
-            MyBase.OnPaint(e)
+        Friend Sub Redraw()
+            If Parent IsNot Nothing Then Parent.Invalidate()
+        End Sub
+
+        Protected Overrides Sub OnParentChanged(ByVal e As EventArgs)
+            MyBase.OnParentChanged(e)
+            If Parent IsNot Nothing Then AddHandler Parent.Paint, AddressOf PaintShapes
+        End Sub
+
+        Private Sub PaintShapes(ByVal sender As Object, ByVal e As PaintEventArgs)
+            ' Shape coordinates start where the container would be docked: the parent's display area.
+            e.Graphics.TranslateTransform(Parent.DisplayRectangle.X, Parent.DisplayRectangle.Y)
             ' Later shapes are drawn over earlier ones, so BringToFront moves a shape to the end.
             For Each s As Shape In Shapes
                 If s.Visible Then s.Draw(e.Graphics)
             Next
+            e.Graphics.ResetTransform()
         End Sub
 
     End Class
