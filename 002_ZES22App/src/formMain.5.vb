@@ -568,7 +568,7 @@ ErrorControl:
             For i As Integer = 0 To 3
                 If inputs(i) > modelInputsCount Then
                     'poniendo como fake las nuevas entradas de cobranet
-                    If inputs(i) >= 9 And inputs(i) <= 9 + modelOutputsCount Then
+                    If inputs(i) >= 9 And inputs(i) < 9 + modelOutputsCount Then
                         inputs(i) -= CByte(8 - modelInputsCount)
                     Else
                         inputs(i) = 0
