@@ -1,0 +1,132 @@
+Imports System.Reflection
+Imports Microsoft.VisualBasic.PowerPacks
+
+''' <summary>Jobs 8-14 through formMain against the device stand-in.</summary>
+Public Class Jobs10Tests
+
+    ''' <summary>Answers every dialog over formMain, OK (or Cancel), and keeps its caption and text.</summary>
+    Private Class Answerer
+        Implements IDisposable
+        Public ReadOnly Seen As New List(Of String)
+        Public Ok As Boolean = True
+        Private ReadOnly t As New Timer With {.Interval = 100}
+
+        Public Sub New(ByVal main As Form)
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f IsNot main AndAlso f.Visible Then
+                                           Dim m As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                           Seen.Add(f.Text & ": " & If(m Is Nothing, "", CStr(m.GetValue(f))))
+                                           CType(If(Ok, f.AcceptButton, f.CancelButton), Button).PerformClick()
+                                           Return
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            t.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function Wait(ByVal condition As Func(Of Boolean)) As Boolean
+        Return FormMainDriver.WaitFor(condition, 8000)
+    End Function
+
+    ''' <summary>formMain connected, after its first refresh has shown the unit.</summary>
+    Private Shared Function Connect() As FormMainDriver
+        Dim d As New FormMainDriver()
+        Assert.True(Wait(Function() d.Form.lblVersion.Text = d.Unit.Version))
+        Return d
+    End Function
+
+    Private Shared Function Bit(ByVal word As UShort, ByVal b As Integer) As Boolean
+        Return (word >> b And 1) = 1
+    End Function
+
+    <Fact>
+    Public Sub Job08SimpleRoutingSendsTheOutputDrawsTheArrowAndMapsACobraNetInput()
+        Using d As FormMainDriver = Connect()
+            Dim f As formMain = d.Form
+            f.rbIN1.Checked = True
+            f.chkOUT2.Checked = True
+            Assert.True(Wait(Function() d.Unit.Settings.Routing(1) = 1))
+            Dim arrow As LineShape = CType(d.Field("_L2"), LineShape)
+            Assert.True(Wait(Function() arrow.Visible AndAlso arrow.Y1 = f.rbIN1.Top + 10))
+
+            ' 2x2: the third row is CobraNet input 1; bundle 1000, channel 5.
+            f.txtSimpleCnInBundle3.Focus()
+            f.txtSimpleCnInBundle3.Text = "1000"
+            f.txtSimpleCnInChannel3.Focus()
+            f.txtSimpleCnInChannel3.Text = "5"
+            f.txtSimpleCnInBundle4.Focus()
+            Assert.True(Wait(Function() d.Unit.Settings.RxBundle(0) = 1000 AndAlso d.Unit.Settings.RxSubmap(0, 4) = 1), "rx " & d.Unit.Settings.RxBundle(0) & " " & d.Unit.Settings.RxSubmap(0, 4) & " focus " & f.txtSimpleCnInChannel3.Focused)
+            Assert.True(Wait(Function() f.txtSimpleCnInChannel3.Text = "5"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job09AdvancedMatrixAndCobraNetGridsWithTheClashWarning()
+        Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
+            Dim f As formMain = d.Form
+            Dim s As ZES22Device.Settings = d.Unit.Settings
+            f.rbControlAvanzado.Checked = True
+            f.rbMatrixAdvIn2.Checked = True
+            f.cbMatrixAdvOut5.Checked = True
+            Assert.True(Wait(Function() s.Routing(8) = 2))
+            Assert.True(Wait(Function() CType(d.Field("_LineMatrixAdv5"), LineShape).Visible))
+
+            ' CobraNet input 3 from bundle 2000, channel 3.
+            f.dgCobranetAdvInputs.Rows(2).Cells(1).Value = "2000"
+            f.dgCobranetAdvInputs.Rows(2).Cells(2).Value = "3"
+            Assert.True(Wait(Function() s.RxBundle(2) = 2000 AndAlso s.RxSubmap(2, 2) = 3))
+
+            ' Slot 2 sends bundle 3000 with CobraNet output 1 on its first channel.
+            f.rbOutputSlot2.Checked = True
+            f.dgCobranetAdvOutputs.Rows(0).Cells(0).Value = "3000"
+            f.dgCobranetAdvOutputs.Rows(0).Cells(2).Value = "Cobranet Out 1"
+            Assert.True(Wait(Function() s.TxBundle(1) = 3000 AndAlso s.TxSubmap(1, 0) = 1 AndAlso d.Zes.Info.Cobranet.usCM2_TxBundle(1) = 3000))
+            Assert.Empty(a.Seen)
+
+            ' The same bundle on slot 3 warns, then moves it there.
+            f.rbOutputSlot3.Checked = True
+            Assert.True(Wait(Function() CStr(f.dgCobranetAdvOutputs.Rows(0).Cells(0).Value) = "0"))
+            f.dgCobranetAdvOutputs.Rows(0).Cells(0).Value = "3000"
+            Assert.True(Wait(Function() s.TxBundle(1) = 0 AndAlso s.TxBundle(2) = 3000))
+            Assert.Equal({"Warning: Bundle 3000 is already in use on slot 2." & vbNewLine & "If you go on this configuration will be overwritten." & vbNewLine & vbNewLine & "Continue anyway?"}, a.Seen)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job10PriorityControlsReachTheUnitAndComeBack()
+        Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
+            Dim f As formMain = d.Form
+            Dim s As ZES22Device.Settings = d.Unit.Settings
+            f.TabControl1.SelectedTab = f.TabPageAdvanced
+            f.tkbGainInputPrio.Value = -10
+            GetType(TrackBar).GetMethod("OnScroll", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.tkbGainInputPrio, {EventArgs.Empty})
+            f.rbtManiobra5vPrio.Checked = True
+            f.chkEnableCobraNetTXPrio.Checked = True
+            f.chkEnableCobraNetRXPrio.Checked = True
+            f.chkManiobra24V.Checked = True
+            f.btnLocalPrioFirst.PerformClick()
+            Assert.True(Wait(Function() s.PrioGain = -10 AndAlso s.PrioActiveHigh AndAlso s.TxPrioEnabled AndAlso s.RxPrioEnabled AndAlso s.Man24V AndAlso s.LocalPrioFirst))
+            Assert.True(Wait(Function() f.btnLocalPrioFirst.Text = ">>" AndAlso f.lblGainInputPrio.Text = "-10"))
+
+            ' Each address and submap asks for a restart.
+            f.nudAddr_bundlePrioTX.Value = 100
+            f.nudAddr_bundlePrioRX.Value = 3000
+            f.numPrioSubMapTX.Value = 3
+            f.numPrioSubMapRX.Value = 4
+            Assert.True(Wait(Function() s.TxPrioBundle = 100 AndAlso s.RxPrioBundle = 3000 AndAlso s.TxPrioSubmap = 3 AndAlso s.RxPrioSubmap = 4))
+            Assert.Equal(4, a.Seen.Count)
+            Assert.All(a.Seen, Sub(m) Assert.EndsWith(": Restart ZES22 to apply changes", m))
+
+            f.rbtManiobra0vPrio.Checked = True
+            Assert.True(Wait(Function() Not s.PrioActiveHigh))
+            Assert.True(Wait(Function() d.Zes.Info.Prio.ent_man_nivel_activacion = 0 AndAlso f.rbtManiobra0vPrio.Checked))
+        End Using
+    End Sub
+
+End Class
