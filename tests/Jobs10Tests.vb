@@ -17,7 +17,7 @@ Public Class Jobs10Tests
                                        If f IsNot main AndAlso f.Visible Then
                                            Dim m As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                                            Seen.Add(f.Text & ": " & If(m Is Nothing, "", CStr(m.GetValue(f))))
-                                           CType(If(Ok, f.AcceptButton, f.CancelButton), Button).PerformClick()
+                                           CType(If(Ok OrElse f.CancelButton Is Nothing, f.AcceptButton, f.CancelButton), Button).PerformClick()
                                            Return
                                        End If
                                    Next
@@ -126,6 +126,64 @@ Public Class Jobs10Tests
             f.rbtManiobra0vPrio.Checked = True
             Assert.True(Wait(Function() Not s.PrioActiveHigh))
             Assert.True(Wait(Function() d.Zes.Info.Prio.ent_man_nivel_activacion = 0 AndAlso f.rbtManiobra0vPrio.Checked))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job11DataVlanWarnsOnceInFiveSecondsAudioVlanAsksForARestart()
+        Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
+            Dim f As formMain = d.Form
+            Dim s As ZES22Device.Settings = d.Unit.Settings
+            f.TabControl1.SelectedTab = f.TabPageAdvanced
+            a.Ok = False
+            f.nudVLAND.Value = 5
+            Assert.Equal({"Warning", "ZES22App"}, a.Seen.Select(Function(m) m.Split(":"c)(0).Split(" "c)(0)))
+            Assert.True(Wait(Function() f.nudVLAND.Value = 1))
+            a.Ok = True
+            a.Seen.Clear()
+            f.nudVLAND.Value = 10
+            f.nudVLAND.Value = 11
+            f.nudVLANA.Value = 20
+            Assert.True(Wait(Function() s.VlanData = 11 AndAlso s.VlanAudio = 20))
+            Assert.Equal(4, a.Seen.Count)
+            Assert.StartsWith("Warning: Editing the VLAN configuration", a.Seen(0))
+            Assert.True(Wait(Function() f.nudVLAND.Value = 11 AndAlso f.nudVLANA.Value = 20))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job12GpioLine5AsAnActiveHighOutputShowsItsLiveLevel()
+        Using d As FormMainDriver = Connect()
+            Dim f As formMain = d.Form
+            Dim s As ZES22Device.Settings = d.Unit.Settings
+            f.TabControl1.SelectedTab = f.TabPageAdvanced
+            f.nudIDGPIO.Value = 5
+            f.rbtEntradaGPIO.Checked = True
+            Assert.True(Wait(Function() Bit(s.GpioInput, 9)))
+            Assert.True(Wait(Function() f.rbtEntradaGPIO.Checked))
+            f.rbtSalidaGPIO.Checked = True
+            f.rbtActivoA5VGPIO.Checked = True
+            Assert.True(Wait(Function() Not f.checkGPIOEnable.Checked AndAlso f.rbtActivoA5VGPIO.Checked AndAlso f.rbtSalidaGPIO.Checked))
+            f.checkGPIOEnable.Checked = True
+            Assert.True(Wait(Function() Not Bit(s.GpioInput, 9) AndAlso Bit(s.GpioLevel, 9) AndAlso Bit(s.GpioOutput, 9)))
+            Assert.True(Wait(Function() f.labelGPIO5.Text = "1"))
+            Assert.Equal("0", f.labelGPIO4.Text)
+            f.checkGPIOEnable.Checked = False
+            Assert.True(Wait(Function() f.labelGPIO5.Text = "0"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job13SerialPortSwitchesBetweenRs232AndRs485()
+        Using d As FormMainDriver = Connect()
+            Dim f As formMain = d.Form
+            f.TabControl1.SelectedTab = f.TabPageAdvanced
+            f.rb232.Checked = True
+            Assert.True(Wait(Function() d.Unit.Settings.Rs232 AndAlso d.Zes.Info.Serial.rs232_485))
+            Assert.True(Wait(Function() f.rb232.Checked))
+            f.rb485.Checked = True
+            Assert.True(Wait(Function() Not d.Unit.Settings.Rs232 AndAlso Not d.Zes.Info.Serial.rs232_485))
+            Assert.True(Wait(Function() f.rb485.Checked))
         End Using
     End Sub
 
