@@ -187,4 +187,46 @@ Public Class Jobs10Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Job14PresetFileWithModelCheckDefaultPresetFactoryAndReset()
+        Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
+            Dim f As formMain = d.Form
+            Dim u As ZES22Device.Unit = d.Unit
+            Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "jobs10-" & Guid.NewGuid().ToString("N"))).FullName
+            Dim file As String = IO.Path.Combine(dir, "preset.zes")
+            u.Settings.PrioGain = -7
+            Assert.True(Wait(Function() d.Zes.Info.Prio.gainPrio = -7))
+            f.SaveFileDialog.InitialDirectory = dir
+            f.SaveFileDialog.FileName = file
+            f.btnGuardarPreset.PerformClick()
+            Assert.True(IO.File.Exists(file))
+
+            u.Settings.PrioGain = 0
+            Assert.True(Wait(Function() d.Zes.Info.Prio.gainPrio = 0))
+            f.OpenFileDialog.InitialDirectory = dir
+            f.OpenFileDialog.FileName = file
+            f.btnCargarPreset.PerformClick()
+            Assert.True(Wait(Function() u.Settings.PrioGain = -7 AndAlso u.StartCount = 1))
+            Assert.EndsWith(": Device will now restart automatically", a.Seen.Last())
+
+            ' A preset of a 2x2 unit is refused by a 3x1 unit.
+            u.Inputs = 3
+            Assert.True(Wait(Function() d.Zes.Info.Data.num_entradas = 3))
+            f.btnCargarPreset.PerformClick()
+            Assert.EndsWith(": To be able to load selected configuration," & vbNewLine & "device model must be set to 2 inputs x 2 outputs.", a.Seen.Last())
+            IO.Directory.Delete(dir, True)
+
+            f.btnGuardarDefault.PerformClick()
+            Assert.True(Wait(Function() u.DefaultPreset IsNot Nothing AndAlso u.DefaultPreset.PrioGain = -7))
+            f.btnCargarFabrica.PerformClick()
+            Assert.True(Wait(Function() u.Settings.PrioGain = 0))
+            Assert.StartsWith("Warning: Factory settings will be loaded on the device.", a.Seen(a.Seen.Count - 2))
+            f.btnCargaDefault.PerformClick()
+            Assert.True(Wait(Function() u.Settings.PrioGain = -7))
+            Assert.EndsWith(": ZES22 will now restart automatically", a.Seen.Last())
+            f.btnReset.PerformClick()
+            Assert.True(Wait(Function() u.StartCount = 2))
+        End Using
+    End Sub
+
 End Class
