@@ -1,5 +1,8 @@
 Imports System.Reflection
 
+' The forms of all tests share one Windows Forms run-time, which Mono does not start twice at once.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' formMain as the program opens it, connected to a device stand-in on a free loopback port.
 ''' </summary>

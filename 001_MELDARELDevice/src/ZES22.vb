@@ -2903,7 +2903,7 @@ err:
         paramToSend(2) = myCByte(gain)
 
         ComandoOUT = convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_COBRANET_VOLUME, UDP_SET, paramToSend)
-        add_Command_ZES22_Channel(ComandoOUT)
+        add_Command_ZES22_Channel_E_S(ComandoOUT)
 
         paramToSend = Nothing
         ComandoOUT = Nothing
