@@ -82,9 +82,10 @@ Public Class DeviceStandInTests
     Public Sub CobranetMetersFollowTheChannelVolumes()
         Dim zes As ZES22 = Connect(New Unit("127.0.0.1", 0, "1.1.2", 2, 8))
         zes.foSetCm2Volume(True, 3, -20)
-        Assert.True(WaitFor(Function() zes.foGetCobranetVumeters().inputPeak(2) = -26))
+        Assert.True(WaitFor(Function() zes.foGetCobranetVumeters().inputPeak(2) <= -26))
         Dim v As ZES22.sCOBRANET_VUMETERS = zes.foGetCobranetVumeters()
-        Assert.Equal(New SByte() {-6, -32, -12}, {v.inputPeak(0), v.inputRMS(2), v.outputRMS(0)})
+        Assert.InRange(v.inputPeak(2), -30, -26)
+        Assert.Equal(New Integer() {6, 20, 6}, {v.inputPeak(2) - v.inputRMS(2), v.inputPeak(0) - v.inputPeak(2), v.outputPeak(0) - v.outputRMS(0)})
     End Sub
 
     <Fact>

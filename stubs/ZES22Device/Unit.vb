@@ -49,6 +49,7 @@ Public Class Unit
     Public ReplyFault As Integer
 
     Private _port As Integer
+    Private swing As Integer
     Private udp As UdpClient
     Private o As List(Of Byte)
 
@@ -106,6 +107,7 @@ Public Class Unit
         If sum Mod 256 <> f(5) Then Return Nothing
 
         Dim cmd As Integer = f(2) * 256 + f(3)
+        swing = (Environment.TickCount \ 200) Mod 5
         Dim p(f.Length - 7) As Byte
         Array.Copy(f, 6, p, 0, p.Length)
         Dim name As String = CommandName(cmd)
@@ -389,8 +391,9 @@ Public Class Unit
         Return If(c.Mute, -100, Level(c.Gain, below))
     End Function
 
-    Private Shared Function Level(ByVal gain As Integer, ByVal below As Integer) As Integer
-        Return Math.Max(-100, gain - below)
+    ''' <summary>A level under the gain that swings a little from one reply to the next, as a signal does.</summary>
+    Private Function Level(ByVal gain As Integer, ByVal below As Integer) As Integer
+        Return Math.Max(-100, gain - below - swing)
     End Function
 
     Private Shared Function SetBit(ByVal word As UShort, ByVal line As Byte, ByVal value As Boolean) As UShort
