@@ -18,4 +18,14 @@ Public Class FormMainLayout2Tests
         form.Close()
     End Sub
 
+    <Fact>
+    Public Sub SpanishWindowTakesItsCaptionsFromTheSpanishResources()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim form As New formMain("es-ES")
+        Threading.Thread.CurrentThread.CurrentCulture = culture
+        Threading.Thread.CurrentThread.CurrentUICulture = culture
+        Assert.Equal({"Avanzado", "Conectar"}, {form.TabPageAdvanced.Text, form.btnConnect.Text})
+        form.Dispose()
+    End Sub
+
 End Class
