@@ -63,6 +63,14 @@ Public Class Jobs10Tests
             f.txtSimpleCnInBundle4.Focus()
             Assert.True(Wait(Function() d.Unit.Settings.RxBundle(0) = 1000 AndAlso d.Unit.Settings.RxSubmap(0, 4) = 1), "rx " & d.Unit.Settings.RxBundle(0) & " " & d.Unit.Settings.RxSubmap(0, 4) & " focus " & f.txtSimpleCnInChannel3.Focused)
             Assert.True(Wait(Function() f.txtSimpleCnInChannel3.Text = "5"))
+
+            ' CobraNet output 1 into bundle 4000, channel 2.
+            f.txtSimpleCnOutBundle3.Focus()
+            f.txtSimpleCnOutBundle3.Text = "4000"
+            f.txtSimpleCnOutChannel3.Focus()
+            f.txtSimpleCnOutChannel3.Text = "2"
+            f.txtSimpleCnInBundle4.Focus()
+            Assert.True(Wait(Function() d.Unit.Settings.TxBundle(0) = 4000 AndAlso d.Unit.Settings.TxSubmap(0, 1) = 1))
         End Using
     End Sub
 
