@@ -54,6 +54,11 @@ Public Class Jobs10Tests
             Assert.True(Wait(Function() d.Unit.Settings.Routing(1) = 1))
             Dim arrow As LineShape = CType(d.Field("_L2"), LineShape)
             Assert.True(Wait(Function() arrow.Visible AndAlso arrow.Y1 = f.rbIN1.Top + 10))
+            ' A source the panel does not show (CobraNet input 3 of a 2x2) draws no arrow.
+            d.Unit.Settings.Routing(0) = 11
+            Assert.True(Wait(Function() d.Zes.Info.Cobranet.ucCM2_Salida(0) = 11))
+            FormMainDriver.WaitFor(Function() False, 1200)
+            Assert.False(CType(d.Field("_L1"), LineShape).Visible)
 
             ' 2x2: the third row is CobraNet input 1; bundle 1000, channel 5.
             f.txtSimpleCnInBundle3.Focus()
@@ -103,6 +108,10 @@ Public Class Jobs10Tests
             f.dgCobranetAdvOutputs.Rows(0).Cells(0).Value = "3000"
             Assert.True(Wait(Function() s.TxBundle(1) = 0 AndAlso s.TxBundle(2) = 3000))
             Assert.Equal({"Warning: Bundle 3000 is already in use on slot 2." & vbNewLine & "If you go on this configuration will be overwritten." & vbNewLine & vbNewLine & "Continue anyway?"}, a.Seen)
+
+            ' A unit without physical inputs starts the matrix on CobraNet input 1.
+            d.Unit.Inputs = 0
+            Assert.True(Wait(Function() f.rbMatrixAdvIn5.Checked AndAlso Not f.rbMatrixAdvIn4.Checked))
         End Using
     End Sub
 
