@@ -227,7 +227,7 @@ salirSelect:
     Private Sub txtIP_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtIP.KeyPress
 
         ' Enter acts as the Connect button. Handled stops the key from reaching the text box.
-        If e.KeyChar = ChrW(Keys.Return) Then
+        If e.KeyChar = ChrW(Keys.Return) AndAlso btnConnect.Enabled Then
             btnConnect_Click(Nothing, Nothing)
             e.Handled = True
         End If
