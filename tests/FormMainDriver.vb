@@ -15,6 +15,8 @@ Friend Class FormMainDriver
         Form = New formMain(lang)
         Form.Show()
         Form.Activate()
+        ' Without a window manager (bare Xvfb) Mono raises no Activated: raise it as a desktop would.
+        If Not WaitFor(Function() Not CBool(Field("Automatico")), 1000) Then GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, {EventArgs.Empty})
         Assert.True(WaitFor(Function() Not CBool(Field("Automatico"))), "formMain was not activated")
         Form.txtIP.Text = "127.0.0.1:" & Unit.Port
         Form.btnConnect.PerformClick()
