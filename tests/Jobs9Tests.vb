@@ -1,5 +1,8 @@
 Imports System.Reflection
 
+' Forms under Mono share one display: test classes that open them must not run side by side.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Jobs 3 to 7 (PLAN.md) through formMain against the device stand-in: connection, device
 ''' information, input channel 2, output channel 2 and the model change.
@@ -54,13 +57,14 @@ Public Class Jobs9Tests
             u.Gateway = {127, 0, 0, 1}
             u.Mac = {&H0, &H1B, &HC5, &HA, &HB, &HC}
             u.Errors(15) = 1
+            u.EventLog = {9, 1, 15, 1, 255, 0}
             u.Version = "1.1.3"
             Assert.True(FormMainDriver.WaitFor(Function() f.lblVersion.Text = "1.1.3"))
             Assert.Equal({"oper", "pw", "41", "42", "1", "127.0.0.9", "255.255.0.0", "127.0.0.1", "00:1B:C5:0A:0B:0C"},
                          {f.lblUsuario.Text, f.lblclave.Text, f.lblNTC1.Text, f.lblNTC2.Text, f.lblFan.Text, f.lblIP.Text, f.lblMask.Text, f.lblGateway.Text, f.lblMAC.Text})
             Assert.True(f.chkErrDSP1.Checked)
             Assert.False(f.chkErrDSP2.Checked)
-            Assert.Equal("", f.txtLog.Text)
+            Assert.Equal("Error EEPROM ETX" & vbCrLf & "Error DSP 1" & vbCrLf, f.txtLog.Text)
         End Using
     End Sub
 
@@ -146,9 +150,8 @@ Public Class Jobs9Tests
             f.rb31.Checked = True
             t.Stop()
             Assert.Equal(2, answered)
-            Assert.Equal(3, d.Unit.Inputs)
-            Assert.Equal(1UI, d.Unit.StartCount)
             Assert.False(f.TabPageAudio.Enabled)
+            Assert.True(FormMainDriver.WaitFor(Function() d.Unit.Inputs = 3 AndAlso d.Unit.StartCount = 1UI))
             Assert.True(FormMainDriver.WaitFor(Function() f.TabPageAudio.Enabled, 12000))
             Assert.Equal({True, True, True, False, True, False},
                          {f.rbEntrada1.Visible, f.rbEntrada2.Visible, f.rbEntrada3.Visible, f.rbEntrada4.Visible, f.rbSalida1.Visible, f.rbSalida2.Visible})

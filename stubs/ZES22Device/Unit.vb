@@ -35,6 +35,8 @@ Public Class Unit
     Public UserName As String = "admin"
     Public Password As String = "zes22"
     Public Errors(31) As Byte
+    ''' <summary>Event log: up to 50 (code, detail) pairs; the rest of the log reads as empty (255).</summary>
+    Public EventLog() As Byte = {}
     Public Temperatures() As Byte = {38, 35, 33}
     Public Fan As Byte
     Public StartCount As UInteger
@@ -193,7 +195,7 @@ Public Class Unit
         W(s.GpioInput) : W(s.GpioLevel) : W(s.GpioOutput)      ' 180
         B(s.PrioActiveHigh) : B(0)                             ' 186
         W(s.TxPrioBundle)                                      ' 188
-        For i As Integer = 0 To 49 : B(255) : B(0) : Next      ' 190 event log, empty
+        For i As Integer = 0 To 99 : B(If(i < EventLog.Length, EventLog(i), If(i Mod 2 = 0, 255, 0))) : Next ' 190 event log
         B(0) : B(s.PrioGain)                                   ' 290
         For Each c In s.Output : B(c.Mute) : Next              ' 292
         B(0)
