@@ -1,8 +1,5 @@
 Imports System.Reflection
 
-' Forms under Mono share one display: test classes that open them must not run side by side.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
 ''' Jobs 3 to 7 (PLAN.md) through formMain against the device stand-in: connection, device
 ''' information, input channel 2, output channel 2 and the model change.
