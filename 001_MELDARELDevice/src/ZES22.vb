@@ -4059,7 +4059,7 @@ err:
     Private Sub Main()
         Static Stop_hebra As Boolean = False
 
-        While Not (Stop_hebra)
+        While Not (Stop_hebra) And Hebra Is Thread.CurrentThread
             Try
                 Thread.Sleep(1)
                 send_Command_ZES22()
