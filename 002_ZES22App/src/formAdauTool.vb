@@ -53,7 +53,7 @@ Public Class formAdauTool
 
     End Sub
 
-    Private Sub cmdDesconectar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDesconectar.Click
+    Private Sub cmdDesconectar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDesconectar.Click, MyBase.FormClosed
 
         If pComandos.Enabled = True Then
             Text = "Equipo Desconectado"
