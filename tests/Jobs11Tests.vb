@@ -63,8 +63,11 @@ Public Class Jobs11Tests
         tool.txtDireccionSet.Text = " "
         Assert.Equal("Tiene que rellenar el campo Dirección.", MessageOf(tool.cmdGet))
         Assert.Equal("Tiene que rellenar los campos Dirección y Datos.", MessageOf(tool.cmdSet))
-        tool.cmdDesconectar.PerformClick()
+        ' Closing the tool closes its link: the link's worker thread ends, so the program can end.
+        Dim zes As Object = GetType(formAdauTool).GetField("_equipo", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(tool)
+        Dim worker As Threading.Thread = CType(zes.GetType().GetField("Hebra", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(zes), Threading.Thread)
         tool.Close()
+        Assert.True(FormMainDriver.WaitFor(Function() Not worker.IsAlive, 2000))
         unit.Close()
     End Sub
 
