@@ -4054,7 +4054,8 @@ err:
 
     ''' <summary>
     ''' Body of the worker thread. Dispose aborts the thread, and the resulting ThreadAbortException
-    ''' ends the loop. Any other exception is swallowed so one failed send does not stop the queue.
+    ''' ends the loop; so does Hebra no longer naming this thread, where the abort never arrives.
+    ''' Any other exception is swallowed so one failed send does not stop the queue.
     ''' </summary>
     Private Sub Main()
         Static Stop_hebra As Boolean = False
