@@ -66,12 +66,11 @@ Namespace Global.MELDAREL.Internet
 
             ' Sent up to 10 times, 100 ms apart, until an OK reply echoes the command.
             Using client As New UdpClient(New IPEndPoint(IPAddress.Any, 0))
-                client.Client.ReceiveTimeout = 100
                 For attempt As Integer = 1 To 10
                     client.Send(frame, frame.Length, ip, PORT)
                     Try
                         Dim from As New IPEndPoint(IPAddress.Any, 0)
-                        ok = formMELDARELDiscover.IsValidReply(client.Receive(from), frame)
+                        If client.Client.Poll(100000, SelectMode.SelectRead) Then ok = formMELDARELDiscover.IsValidReply(client.Receive(from), frame)
                     Catch ex As SocketException
                     End Try
                     If ok Then Exit For

@@ -62,7 +62,9 @@ Namespace Global.MELDAREL.Internet
                 Do While Date.Now < deadline
                     Dim from As New IPEndPoint(IPAddress.Any, 0)
                     Dim reply As Byte()
-                    client.Client.ReceiveTimeout = Math.Max(1, CInt((deadline - Date.Now).TotalMilliseconds))
+                    ' Polled in 10 ms steps: a receive timeout did not always end a blocked Receive
+                    ' under Mono.
+                    If Not client.Client.Poll(10000, SelectMode.SelectRead) Then Continue Do
                     Try
                         reply = client.Receive(from)
                     Catch ex As SocketException
