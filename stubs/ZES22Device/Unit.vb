@@ -35,6 +35,8 @@ Public Class Unit
     Public UserName As String = "admin"
     Public Password As String = "zes22"
     Public Errors(31) As Byte
+    ''' <summary>Event log: up to 50 (code, detail) pairs; the rest of the log reads as empty (255).</summary>
+    Public EventLog() As Byte = {}
     Public Temperatures() As Byte = {38, 35, 33}
     Public Fan As Byte
     Public StartCount As UInteger
@@ -49,6 +51,7 @@ Public Class Unit
     Public ReplyFault As Integer
 
     Private _port As Integer
+    Private swing As Integer
     Private udp As UdpClient
     Private o As List(Of Byte)
 
@@ -106,6 +109,7 @@ Public Class Unit
         If sum Mod 256 <> f(5) Then Return Nothing
 
         Dim cmd As Integer = f(2) * 256 + f(3)
+        swing = (Environment.TickCount \ 200) Mod 5
         Dim p(f.Length - 7) As Byte
         Array.Copy(f, 6, p, 0, p.Length)
         Dim name As String = CommandName(cmd)
@@ -193,7 +197,7 @@ Public Class Unit
         W(s.GpioInput) : W(s.GpioLevel) : W(s.GpioOutput)      ' 180
         B(s.PrioActiveHigh) : B(0)                             ' 186
         W(s.TxPrioBundle)                                      ' 188
-        For i As Integer = 0 To 49 : B(255) : B(0) : Next      ' 190 event log, empty
+        For i As Integer = 0 To 99 : B(If(i < EventLog.Length, EventLog(i), If(i Mod 2 = 0, 255, 0))) : Next ' 190 event log
         B(0) : B(s.PrioGain)                                   ' 290
         For Each c In s.Output : B(c.Mute) : Next              ' 292
         B(0)
@@ -389,8 +393,9 @@ Public Class Unit
         Return If(c.Mute, -100, Level(c.Gain, below))
     End Function
 
-    Private Shared Function Level(ByVal gain As Integer, ByVal below As Integer) As Integer
-        Return Math.Max(-100, gain - below)
+    ''' <summary>A level under the gain that swings a little from one reply to the next, as a signal does.</summary>
+    Private Function Level(ByVal gain As Integer, ByVal below As Integer) As Integer
+        Return Math.Max(-100, gain - below - swing)
     End Function
 
     Private Shared Function SetBit(ByVal word As UShort, ByVal line As Byte, ByVal value As Boolean) As UShort
