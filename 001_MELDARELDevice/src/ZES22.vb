@@ -3023,7 +3023,7 @@ err:
 
         'Enviamos el comando.
         ComandoOut = convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_ADAU_DEBUG, UDP_SET, auxRegADAU)
-        add_Command_ZES22(ComandoOut)
+        add_Command_ZES22_If_Not_Equal(ComandoOut)
         auxRegADAU = Nothing
         ComandoOut = Nothing
         Ret = ZES22_ERR_OK
