@@ -4109,7 +4109,7 @@ err:
     ''' frame is six bytes long with a length of 0. Replies have an eight-byte header instead, so
     ''' their payload starts at offset 8.
     ''' </summary>
-    Private Function convert_Command_To_ZES22_Protocol(ByVal Command As UInt16, ByVal RW As Byte, ByVal Param() As Byte) As Byte()
+    Friend Function convert_Command_To_ZES22_Protocol(ByVal Command As UInt16, ByVal RW As Byte, ByVal Param() As Byte) As Byte()
         Dim tempFull() As Byte
         Dim CommandByteArray() As Byte
         Dim ParamByteArray() As Byte
@@ -4456,7 +4456,7 @@ ErrorInternalEventHandler:
     ''' length is given in bytes 0–1. Byte 5 itself is not summed. The caller has already checked
     ''' that the frame is exactly that length plus 8, so every index read here exists.
     ''' </summary>
-    Private Function check_ZES22_CheckSum(ByVal Command() As Byte) As Boolean
+    Friend Shared Function check_ZES22_CheckSum(ByVal Command() As Byte) As Boolean
         Dim iSize As UInt16
         Dim CheckSum_original As Byte
         Dim TotalSumBytes As Long

@@ -37,9 +37,9 @@ Namespace Global.MELDAREL.Internet
         Private Sub btnConfirm_Click(sender As Object, e As EventArgs) Handles btnConfirm.Click
             Dim parts As String() = txtNewIp.Text.Trim.Split("."c)
             Dim macParts As String() = mac.Split(":"c)
-            ' Header (length 10, command, RW 2 = set, checksum) then MAC and new IP.
-            Dim frame(15) As Byte
-            Dim sum As Integer = 0
+            ' Parameters: the MAC, then the new IP.
+            Dim param(9) As Byte
+            Dim frame As Byte()
             Dim ok As Boolean = False
 
             If parts.Length <> 4 Then
@@ -47,22 +47,16 @@ Namespace Global.MELDAREL.Internet
                 Exit Sub
             End If
             For n As Integer = 0 To 3
-                If Not Byte.TryParse(parts(n), frame(12 + n)) Then
+                If Not Byte.TryParse(parts(n), param(6 + n)) Then
                     lblStatus.Text = If(es, "Dirección IP no válida", "Invalid IP address")
                     Exit Sub
                 End If
             Next
             For n As Integer = 0 To 5
-                frame(6 + n) = Convert.ToByte(macParts(n), 16)
+                param(n) = Convert.ToByte(macParts(n), 16)
             Next
-            frame(1) = 10
-            frame(2) = ZES22_COMMAND_SET_IP >> 8
-            frame(3) = ZES22_COMMAND_SET_IP And &HFF
-            frame(4) = 2
-            For Each b As Byte In frame
-                sum += b
-            Next
-            frame(5) = CByte(sum Mod 256)
+            ' RW 2: set.
+            frame = New MELDAREL.Device.ZES22().convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_IP, 2, param)
 
             ' Sent up to 10 times, 100 ms apart, until an OK reply echoes the command.
             Using client As New UdpClient(New IPEndPoint(IPAddress.Any, 0))

@@ -33,21 +33,17 @@ Namespace Global.MELDAREL.Internet
         ''' matching, "OK" status and checksum of bytes 0–4, 6–7 and the payload, mod 256.
         ''' </summary>
         Friend Shared Function IsValidReply(ByVal reply() As Byte, ByVal request() As Byte) As Boolean
-            Dim sum As Integer = 0
             If reply.Length < 8 OrElse reply.Length <> reply(0) * 256 + reply(1) + 8 Then Return False
             If reply(2) <> request(2) Or reply(3) <> request(3) Or reply(4) <> request(4) Then Return False
             If reply(6) <> &H4F Or reply(7) <> &H4B Then Return False
-            For n As Integer = 0 To reply.Length - 1
-                If n <> 5 Then sum += reply(n)
-            Next
-            Return reply(5) = sum Mod 256
+            Return MELDAREL.Device.ZES22.check_ZES22_CheckSum(reply)
         End Function
 
         Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
             Dim address As IPAddress = Nothing
             Dim port As UShort
-            ' GET_INFO: length 0, command &H0000, RW 1 (get), checksum 1, no parameters.
-            Dim request As Byte() = {0, 0, 0, 0, 1, 1}
+            ' GET_INFO: command &H0000, RW 1 (get), no parameters.
+            Dim request As Byte() = New MELDAREL.Device.ZES22().convert_Command_To_ZES22_Protocol(&H0, 1, Nothing)
 
             lvUnits.Items.Clear()
             If Not IPAddress.TryParse(txtAddress.Text.Trim, address) Or Not UShort.TryParse(txtPort.Text.Trim, port) Then
