@@ -55,3 +55,29 @@ Friend Class FormMainDriver
     End Sub
 
 End Class
+
+''' <summary>Answers every dialog over the main form, OK (or Cancel), and keeps its caption and text.</summary>
+Friend Class Answerer
+    Implements IDisposable
+    Public ReadOnly Seen As New List(Of String)
+    Public Ok As Boolean = True
+    Private ReadOnly t As New Timer With {.Interval = 100}
+
+    Public Sub New(ByVal main As Form)
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f IsNot main AndAlso f.Visible Then
+                                       Dim m As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                       Seen.Add(f.Text & ": " & If(m Is Nothing, "", CStr(m.GetValue(f))))
+                                       CType(If(Ok OrElse f.CancelButton Is Nothing, f.AcceptButton, f.CancelButton), Button).PerformClick()
+                                       Return
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        t.Dispose()
+    End Sub
+End Class

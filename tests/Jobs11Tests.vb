@@ -61,8 +61,11 @@ Public Class Jobs11Tests
 
         tool.txtDireccionGet.Text = ""
         tool.txtDireccionSet.Text = " "
-        Assert.Equal("Tiene que rellenar el campo Dirección.", MessageOf(tool.cmdGet))
-        Assert.Equal("Tiene que rellenar los campos Dirección y Datos.", MessageOf(tool.cmdSet))
+        Dim answerer As New Answerer(tool)
+        tool.cmdGet.PerformClick()
+        tool.cmdSet.PerformClick()
+        answerer.Dispose()
+        Assert.Equal({"Error: Tiene que rellenar el campo Dirección.", "Error: Tiene que rellenar los campos Dirección y Datos."}, answerer.Seen)
         ' Closing the tool closes its link: the link's worker thread ends, so the program can end.
         Dim zes As Object = GetType(formAdauTool).GetField("_equipo", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(tool)
         Dim worker As Threading.Thread = CType(zes.GetType().GetField("Hebra", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(zes), Threading.Thread)
@@ -70,23 +73,6 @@ Public Class Jobs11Tests
         Assert.True(FormMainDriver.WaitFor(Function() Not worker.IsAlive, 2000))
         unit.Close()
     End Sub
-
-    ''' <summary>Clicks the button and returns the text of the message box it opens, which is then closed.</summary>
-    Private Shared Function MessageOf(ByVal button As Button) As String
-        Dim text As String = Nothing
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(box))
-                                   box.Close()
-                               End Sub
-        timer.Start()
-        button.PerformClick()
-        timer.Dispose()
-        Return text
-    End Function
 
     <Fact>
     Public Sub LanguageButtonSavesSpanishAndReopensTheWindowInSpanish()

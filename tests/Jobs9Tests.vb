@@ -132,21 +132,12 @@ Public Class Jobs9Tests
     <Fact>
     Public Sub Job7_ModelChange2x2To3x1()
         Using d As New FormMainDriver(version:="1.1.0")
-            Dim f As formMain = d.Form, answered As Integer = 0
+            Dim f As formMain = d.Form
             ' The user answers OK to the confirmation and to the restart notice.
-            Dim t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                       If box IsNot f AndAlso box.Modal Then
-                                           answered += 1
-                                           box.AcceptButton.PerformClick()
-                                       End If
-                                   Next
-                               End Sub
-            t.Start()
+            Dim answerer As New Answerer(f)
             f.rb31.Checked = True
-            t.Stop()
-            Assert.Equal(2, answered)
+            answerer.Dispose()
+            Assert.Equal(2, answerer.Seen.Count)
             Assert.False(f.TabPageAudio.Enabled)
             Assert.True(FormMainDriver.WaitFor(Function() d.Unit.Inputs = 3 AndAlso d.Unit.StartCount = 1UI))
             Assert.True(FormMainDriver.WaitFor(Function() f.TabPageAudio.Enabled, 12000))
