@@ -17,6 +17,10 @@ Public Class Jobs9Tests
 
     <Fact>
     Public Sub Job3_ConnectByButtonAndEnter_InvalidIp_Disconnect_ClearList()
+        Using started As New formMain("en-GB")
+            started.Show()
+            Assert.False(started.btnConnect.Enabled)
+        End Using
         Using d As New FormMainDriver()
             Dim f As formMain = d.Form
             Assert.True(FormMainDriver.WaitFor(Function() Logged(f, "ZES22 Connected") = 1))

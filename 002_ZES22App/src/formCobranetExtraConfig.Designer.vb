@@ -85,21 +85,21 @@ Partial Class formCobranetExtraConfig
         '
         Me.lblHdrIn.Location = New System.Drawing.Point(60, 60)
         Me.lblHdrIn.Name = "lblHdrIn"
-        Me.lblHdrIn.Size = New System.Drawing.Size(65, 28)
+        Me.lblHdrIn.Size = New System.Drawing.Size(74, 28)
         Me.lblHdrIn.TabIndex = 2
         Me.lblHdrIn.Text = "Input volume (dB)"
         '
         'lblHdrOut
         '
-        Me.lblHdrOut.Location = New System.Drawing.Point(125, 60)
+        Me.lblHdrOut.Location = New System.Drawing.Point(150, 60)
         Me.lblHdrOut.Name = "lblHdrOut"
-        Me.lblHdrOut.Size = New System.Drawing.Size(65, 28)
+        Me.lblHdrOut.Size = New System.Drawing.Size(74, 28)
         Me.lblHdrOut.TabIndex = 3
         Me.lblHdrOut.Text = "Output volume (dB)"
         '
         'lblHdrInVum
         '
-        Me.lblHdrInVum.Location = New System.Drawing.Point(200, 60)
+        Me.lblHdrInVum.Location = New System.Drawing.Point(240, 60)
         Me.lblHdrInVum.Name = "lblHdrInVum"
         Me.lblHdrInVum.Size = New System.Drawing.Size(220, 28)
         Me.lblHdrInVum.TabIndex = 4
@@ -107,7 +107,7 @@ Partial Class formCobranetExtraConfig
         '
         'lblHdrOutVum
         '
-        Me.lblHdrOutVum.Location = New System.Drawing.Point(430, 60)
+        Me.lblHdrOutVum.Location = New System.Drawing.Point(470, 60)
         Me.lblHdrOutVum.Name = "lblHdrOutVum"
         Me.lblHdrOutVum.Size = New System.Drawing.Size(220, 28)
         Me.lblHdrOutVum.TabIndex = 5
@@ -122,7 +122,7 @@ Partial Class formCobranetExtraConfig
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.AutoScroll = True
-        Me.ClientSize = New System.Drawing.Size(670, 490)
+        Me.ClientSize = New System.Drawing.Size(710, 490)
         Me.Controls.Add(Me.lblHdrOutVum)
         Me.Controls.Add(Me.lblHdrInVum)
         Me.Controls.Add(Me.lblHdrOut)

@@ -46,7 +46,7 @@ Public Class formCobranetExtraConfig
                 Dim nud As New NumericUpDown()
                 nud.Minimum = ZES22.MIN_GAIN
                 nud.Maximum = ZES22.MAX_GAIN
-                nud.Location = New Point(60 + d * 65, y)
+                nud.Location = New Point(60 + d * 90, y)
                 nud.Size = New Size(58, 20)
                 Dim input As Boolean = (d = 0), chNum As Integer = ch + 1
                 AddHandler nud.ValueChanged, Sub() VolumeChanged(nud, input, chNum)
@@ -55,13 +55,13 @@ Public Class formCobranetExtraConfig
                 For k As Integer = 0 To 1
                     Dim pb As New ProgressBar()
                     pb.Maximum = ZES22.MAX_GAIN - ZES22.MIN_GAIN
-                    pb.Location = New Point(200 + d * 230, y + k * 11)
+                    pb.Location = New Point(240 + d * 230, y + k * 11)
                     pb.Size = New Size(150, 9)
                     pbVum(d * 2 + k, ch) = pb
                     Me.Controls.Add(pb)
                 Next
                 Dim lbl As New Label()
-                lbl.Location = New Point(355 + d * 230, y + 3)
+                lbl.Location = New Point(395 + d * 230, y + 3)
                 lbl.Size = New Size(72, 18)
                 lblVum(d, ch) = lbl
                 Me.Controls.Add(lbl)

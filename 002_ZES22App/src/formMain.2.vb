@@ -144,6 +144,9 @@ Partial Public Class formMain
             End If
         End If
 
+        ' The address rule of txtIP_TextChanged also holds for the text the form starts with.
+        txtIP_TextChanged(txtIP, EventArgs.Empty)
+
         If Me.IniFileGetKey(fichIni, INI_SECTION, INI_KEY_CONTROL_MODE, sValue) Then
             ' Four spellings, English and Spanish, select advanced control. Any other value leaves
             ' the designer default.

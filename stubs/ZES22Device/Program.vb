@@ -1,5 +1,6 @@
 ' Stands in for the ZES22 unit, a device that is not to be had here: starts one Unit on 127.0.0.1
-' and passes the lines typed on its standard input ("talk N", "event N ID", "vap N CODE") to it.
+' and passes the lines typed on its standard input ("talk N", "event N ID", "vap N CODE", "error N",
+' "log CODE DETAIL") to it.
 Module Program
 
     Sub Main(ByVal args() As String)

@@ -363,11 +363,16 @@ Public Class Unit
         End Select
     End Sub
 
-    ''' <summary>A line as typed on the stand-in's input: "talk N", "event N ID" or "vap N CODE".</summary>
+    ''' <summary>A line as typed on the stand-in's input: "talk N", "event N ID", "vap N CODE", "error N" or "log CODE DETAIL".</summary>
     Public Sub Command(ByVal line As String)
         Dim w() As String = line.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
         SyncLock Me
             Try
+                Select Case w(0)
+                    Case "error" : Errors(CInt(w(1))) = 1 : Return
+                    ' The log keeps its last 50 entries, oldest first.
+                    Case "log" : EventLog = EventLog.Skip(If(EventLog.Length >= 100, 2, 0)).Concat({CByte(w(1)), CByte(w(2))}).ToArray() : Return
+                End Select
                 Dim st As Station = Stations(CInt(w(1)) - 1)
                 Select Case w(0)
                     Case "talk" : st.TalkRequest = True
@@ -377,7 +382,7 @@ Public Class Unit
                 End Select
                 StatusVersion += 1
             Catch
-                Console.WriteLine("commands: talk N | event N ID | vap N CODE  (N = station 1.." & Stations.Length & ")")
+                Console.WriteLine("commands: talk N | event N ID | vap N CODE  (N = station 1.." & Stations.Length & ") | error N  (N = 0..31) | log CODE DETAIL")
             End Try
         End SyncLock
     End Sub
