@@ -14,17 +14,8 @@ Public Class DeviceStandInTests
         Dim zes As New ZES22()
         links.Add(zes)
         zes.foConnect("127.0.0.1", unit.Port)
-        If waitForInfo Then Assert.True(WaitFor(Function() zes.Sinc_Connect AndAlso zes.Info.Data.Version IsNot Nothing))
+        If waitForInfo Then Assert.True(FormMainDriver.WaitFor(Function() zes.Sinc_Connect AndAlso zes.Info.Data.Version IsNot Nothing))
         Return zes
-    End Function
-
-    Private Shared Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim deadline As Date = Date.Now.AddSeconds(5)
-        Do
-            If condition() Then Return True
-            Threading.Thread.Sleep(20)
-        Loop While Date.Now < deadline
-        Return False
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -45,7 +36,7 @@ Public Class DeviceStandInTests
     Public Sub ASetterComesBackInInfo()
         Dim zes As ZES22 = Connect(New Unit("127.0.0.1", 0, "1.1.2", 2, 8))
         zes.foSetGain(2, False, -12)
-        Assert.True(WaitFor(Function() zes.Info.Output(1).pGain = -12))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Output(1).pGain = -12))
     End Sub
 
     <Fact>
@@ -54,12 +45,12 @@ Public Class DeviceStandInTests
         Dim zes As ZES22 = Connect(unit)
         Dim file As String = IO.Path.GetTempFileName()
         zes.foSetGain(1, True, -30)
-        Assert.True(WaitFor(Function() zes.Info.Input(0).pGain = -30))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Input(0).pGain = -30))
         Assert.Equal(1, CInt(zes.foSetSaveFilePreset(file)("state")))
         zes.foSetGain(1, True, -5)
-        Assert.True(WaitFor(Function() zes.Info.Input(0).pGain = -5))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Input(0).pGain = -5))
         Assert.Equal(1, CInt(zes.foSetLoadFilePreset(file)("state")))
-        Assert.True(WaitFor(Function() zes.Info.Input(0).pGain = -30 AndAlso unit.StartCount = 1))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Input(0).pGain = -30 AndAlso unit.StartCount = 1))
 
         Dim other As ZES22 = Connect(New Unit("127.0.0.1", 0, "1.1.2", 4, 8))
         Dim inputs As Integer
@@ -75,14 +66,14 @@ Public Class DeviceStandInTests
         AddHandler zes.receive_Data_Debug_ADAU, Sub(d As Byte) got = d
         zes.set_Reg_ADAU(16400, 77, 1)
         zes.get_Reg_ADAU(16400, 1)
-        Assert.True(WaitFor(Function() got = 77))
+        Assert.True(FormMainDriver.WaitFor(Function() got = 77))
     End Sub
 
     <Fact>
     Public Sub CobranetMetersFollowTheChannelVolumes()
         Dim zes As ZES22 = Connect(New Unit("127.0.0.1", 0, "1.1.2", 2, 8))
         zes.foSetCm2Volume(True, 3, -20)
-        Assert.True(WaitFor(Function() zes.foGetCobranetVumeters().inputPeak(2) <= -26))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.foGetCobranetVumeters().inputPeak(2) <= -26))
         Dim v As ZES22.sCOBRANET_VUMETERS = zes.foGetCobranetVumeters()
         Assert.InRange(v.inputPeak(2), -30, -26)
         Assert.Equal(New Integer() {6, 20, 6}, {v.inputPeak(2) - v.inputRMS(2), v.inputPeak(0) - v.inputPeak(2), v.outputPeak(0) - v.outputRMS(0)})
@@ -95,10 +86,10 @@ Public Class DeviceStandInTests
         Dim asking As Integer = 0
         AddHandler zes.evMicTalkRequest, Sub(m As ZES22.sMIC_STATUS) asking = m.deviceAddr
         unit.Command("talk 3")
-        Assert.True(WaitFor(Function() asking = 3))
+        Assert.True(FormMainDriver.WaitFor(Function() asking = 3))
         Assert.True(zes.foGetMicObject(3).talkRequest)
         zes.foSetACSIDevReqResponse(3, True)
-        Assert.True(WaitFor(Function() zes.foGetMicObject(3).gotWord))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.foGetMicObject(3).gotWord))
     End Sub
 
     <Fact>
@@ -112,7 +103,7 @@ Public Class DeviceStandInTests
         Threading.Thread.Sleep(1000)
         Assert.False(zes.Sinc_Connect)
         unit.ReplyFault = 0
-        Assert.True(WaitFor(Function() zes.Sinc_Connect))
+        Assert.True(FormMainDriver.WaitFor(Function() zes.Sinc_Connect))
     End Sub
 
 End Class
