@@ -83,6 +83,11 @@ Public Class Jobs10Tests
             Assert.True(Wait(Function() s.TxBundle(1) = 0 AndAlso s.TxBundle(2) = 3000))
             Assert.Equal({"Warning: Bundle 3000 is already in use on slot 2." & vbNewLine & "If you go on this configuration will be overwritten." & vbNewLine & vbNewLine & "Continue anyway?"}, a.Seen)
 
+            ' An input button of odd height (another scale) still finds its route lines.
+            f.rbMatrixAdvIn2.Height = 23
+            f.rbMatrixAdvIn2.Checked = True
+            Assert.True(Wait(Function() CType(d.Field("_LineMatrixAdv5"), LineShape).Y1 = CInt(f.rbMatrixAdvIn2.Top + 23 / 2) AndAlso f.cbMatrixAdvOut5.Checked))
+
             ' A unit without physical inputs starts the matrix on CobraNet input 1.
             d.Unit.Inputs = 0
             Assert.True(Wait(Function() f.rbMatrixAdvIn5.Checked AndAlso Not f.rbMatrixAdvIn4.Checked))

@@ -64,8 +64,12 @@ Public Class Jobs11Tests
         Dim answerer As New Answerer(tool)
         tool.cmdGet.PerformClick()
         tool.cmdSet.PerformClick()
+        tool.txtDireccionSet.Text = "0x4010"
+        tool.txtDatosSet.Text = "1FF"
+        tool.cmdSet.PerformClick()
         answerer.Dispose()
-        Assert.Equal({"Error: Tiene que rellenar el campo Dirección.", "Error: Tiene que rellenar los campos Dirección y Datos."}, answerer.Seen)
+        Assert.Equal({"Error: Tiene que rellenar el campo Dirección.", "Error: Tiene que rellenar los campos Dirección y Datos.",
+                      "Error: Dirección (hasta 0xFFFF) y Datos (hasta 0xFF) tienen que ser hexadecimales."}, answerer.Seen)
         ' Closing the tool closes its link: the link's worker thread ends, so the program can end.
         Dim zes As Object = GetType(formAdauTool).GetField("_equipo", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(tool)
         Dim worker As Threading.Thread = CType(zes.GetType().GetField("Hebra", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(zes), Threading.Thread)
@@ -79,6 +83,13 @@ Public Class Jobs11Tests
         Dim ini As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "config.ini")
         Dim saved As String = If(File.Exists(ini), File.ReadAllText(ini), Nothing)
         Try
+            ' The first start, with no language saved, waits for the user's choice.
+            File.Delete(ini)
+            Using first As New formLangSelector()
+                first.Show()
+                Assert.False(FormMainDriver.WaitFor(Function() Not first.Visible, 1000))
+                Assert.Empty(Application.OpenForms.OfType(Of formMain)())
+            End Using
             Using d As New FormMainDriver()
                 d.Form.btnLanguage.PerformClick()
                 Dim selector As formLangSelector = Application.OpenForms.OfType(Of formLangSelector)().Last()

@@ -93,6 +93,9 @@ Public Class Jobs9Tests
             Dim c1 As ZES22Device.Channel = d.Unit.Settings.Input(0)
             Assert.False(c1.Gain <> 0 OrElse c1.EqEnabled OrElse c1.Phantom OrElse c1.Boost OrElse c1.Attenuator)
             Assert.True(FormMainDriver.WaitFor(Function() d.Zes.Info.Input(1).pGain = -20 AndAlso f.lblGainInput.Text = "-20"))
+            ' The top of the frequency spinner is the top of the audio range.
+            f.nudEqInputFreq.Value = f.nudEqInputFreq.Maximum
+            Assert.True(FormMainDriver.WaitFor(Function() c.EqFreq(2) = 24000))
         End Using
     End Sub
 
@@ -130,6 +133,15 @@ Public Class Jobs9Tests
                 c.FilterEnabled AndAlso c.FilterFreq = 120 AndAlso c.FilterGain = -5 AndAlso
                 c.ToneEnabled AndAlso c.ToneFreq = 2000 AndAlso c.ToneGain = -30 AndAlso c.LineGain = -300))
             Assert.False(d.Unit.Settings.Output(0).Mute)
+
+            f.nudEqOutputFreq.Value = f.nudEqOutputFreq.Maximum
+            f.nudFreqFilter.Value = f.nudFreqFilter.Maximum
+            Assert.True(FormMainDriver.WaitFor(Function() c.EqFreq(1) = 24000 AndAlso c.FilterFreq = 24000))
+            ' A boost the spinner cannot show leaves it as it was; the rest of the panel still follows the unit.
+            c.EqBoost(1) = 12
+            c.LimiterThreshold = -9
+            Assert.True(FormMainDriver.WaitFor(Function() f.nudThresHoldLimiter.Value = -9))
+            Assert.Equal(-3D, f.nudEqOutputBoost.Value)
         End Using
     End Sub
 
@@ -137,11 +149,15 @@ Public Class Jobs9Tests
     Public Sub Job7_ModelChange2x2To3x1()
         Using d As New FormMainDriver(version:="1.1.0")
             Dim f As formMain = d.Form
+            ' Cancelled, the confirmation puts the model in use back at once.
+            Dim answerer As New Answerer(f) With {.Ok = False}
+            f.rb31.Checked = True
+            Assert.True(f.rb22.Checked)
             ' The user answers OK to the confirmation and to the restart notice.
-            Dim answerer As New Answerer(f)
+            answerer.Ok = True
             f.rb31.Checked = True
             answerer.Dispose()
-            Assert.Equal(2, answerer.Seen.Count)
+            Assert.Equal(3, answerer.Seen.Count)
             Assert.False(f.TabPageAudio.Enabled)
             Assert.True(FormMainDriver.WaitFor(Function() d.Unit.Inputs = 3 AndAlso d.Unit.StartCount = 1UI))
             Assert.True(FormMainDriver.WaitFor(Function() f.TabPageAudio.Enabled, 12000))

@@ -10,9 +10,13 @@ Public Class formAdauTool
         If (txtDatosSet.Text.Trim = "" Or txtDireccionSet.Text.Trim = "" Or lstDispositivo.SelectedIndex = -1) Then
             MsgBox("Tiene que rellenar los campos Dirección y Datos.", MsgBoxStyle.Information, "Error")
         Else
-            ' CUShort throws OverflowException above 0xFFFF and CByte above 0xFF. The DSP item "1"
-            ' or "2" becomes byte 1 or 2.
-            equipo.set_Reg_ADAU(CUShort(hexToDec(txtDireccionSet.Text.Trim)), CByte(hexToDec(txtDatosSet.Text.Trim)), CByte(lstDispositivo.Items(lstDispositivo.SelectedIndex)))
+            ' Text that is not hex, an address above 0xFFFF or data above 0xFF is told to the user
+            ' and nothing is sent. The DSP item "1" or "2" becomes byte 1 or 2.
+            Try
+                equipo.set_Reg_ADAU(CUShort(hexToDec(txtDireccionSet.Text.Trim)), CByte(hexToDec(txtDatosSet.Text.Trim)), CByte(lstDispositivo.Items(lstDispositivo.SelectedIndex)))
+            Catch ex As Exception
+                MsgBox("Dirección (hasta 0xFFFF) y Datos (hasta 0xFF) tienen que ser hexadecimales.", MsgBoxStyle.Information, "Error")
+            End Try
         End If
 
     End Sub
@@ -23,7 +27,11 @@ Public Class formAdauTool
             MsgBox("Tiene que rellenar el campo Dirección.", MsgBoxStyle.Information, "Error")
         Else
             ' txtDatosGet is filled by the receive_Data_Debug_ADAU handler, not by this call.
-            equipo.get_Reg_ADAU(CUShort(hexToDec(txtDireccionGet.Text.Trim)), CByte(lstDispositivo.Items(lstDispositivo.SelectedIndex)))
+            Try
+                equipo.get_Reg_ADAU(CUShort(hexToDec(txtDireccionGet.Text.Trim)), CByte(lstDispositivo.Items(lstDispositivo.SelectedIndex)))
+            Catch ex As Exception
+                MsgBox("Dirección (hasta 0xFFFF) tiene que ser hexadecimal.", MsgBoxStyle.Information, "Error")
+            End Try
         End If
 
     End Sub

@@ -17,17 +17,17 @@ Public Class formLangSelector
         ' Add any initialization after the InitializeComponent() call.
         Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), "config.ini")
         Dim value As String = Nothing
-        ' A missing key or any value other than the two IDs falls back to English.
+        ' With no language saved the dialog stays open for the user's choice. Any value other
+        ' than the two IDs falls back to English.
         If Not formMain.IniFileGetKey(ini, "APPCONFIG", "lang", value) Then
-            value = english_id
+            Exit Sub
         Else
             If value <> spanish_id And value <> english_id Then
                 value = english_id
             End If
         End If
 
-        ' This constructor always opens the main window and marks the dialog to close itself, even
-        ' when no language was saved (English is then used).
+        ' A saved language opens the main window and marks the dialog to close itself.
         autoClose = True
         Dim form As New formMain(value)
         form.Show()

@@ -114,8 +114,11 @@ Partial Public Class formMain
             End If
             If MessageBox.Show _
             (mensaje, msgboxtitle, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> Windows.Forms.DialogResult.OK Then
-                modelInputsCount = 1
-                modelOutputsCount = 1
+                ' Cancelled: the radio of the model in use is checked again, with the handlers held.
+                Dim modelos() As RadioButton = {rb04, rb13, rb22, rb31, rb40}
+                Automatico = True
+                modelos(modelInputsCount).Checked = True
+                Automatico = False
                 Exit Sub
             End If
 

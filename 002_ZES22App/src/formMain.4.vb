@@ -291,7 +291,7 @@ errProc:
                 btnChangeIp.Enabled = Not (version = "100" Or version = "101" Or version = "102" Or version = "103")
             End If
 
-            If zes.Sinc_Connect And Not changingModelRunning Then
+            If Not (zes Is Nothing) AndAlso zes.Sinc_Connect And Not changingModelRunning Then
                 ' Toggling a static flag on each tick blinks the label between two greens while
                 ' connected.
                 Visible = Not Visible

@@ -120,12 +120,20 @@ Partial Public Class formMain
                 tkbGainOutput.Value = zes.Info.Output(curSelected_Out - 1).pGain
             End If
             chkEqOutputEnable.Checked = zes.Info.Output(curSelected_Out - 1).equalizer.pEnableEq
-            nudEqOutputBoost.Value = zes.Info.Output(curSelected_Out - 1).equalizer.pBoost(j - 1)
-            nudEqOutputFreq.Value = zes.Info.Output(curSelected_Out - 1).equalizer.pFrec(j - 1)
+            ' Out-of-range boost and frequency values, here and for the filter, keep the previous
+            ' display, as on the input.
+            If zes.Info.Output(curSelected_Out - 1).equalizer.pBoost(j - 1) >= nudEqOutputBoost.Minimum And zes.Info.Output(curSelected_Out - 1).equalizer.pBoost(j - 1) <= nudEqOutputBoost.Maximum Then
+                nudEqOutputBoost.Value = zes.Info.Output(curSelected_Out - 1).equalizer.pBoost(j - 1)
+            End If
+            If zes.Info.Output(curSelected_Out - 1).equalizer.pFrec(j - 1) >= nudEqOutputFreq.Minimum And zes.Info.Output(curSelected_Out - 1).equalizer.pFrec(j - 1) <= nudEqOutputFreq.Maximum Then
+                nudEqOutputFreq.Value = zes.Info.Output(curSelected_Out - 1).equalizer.pFrec(j - 1)
+            End If
             nudEqOutputQ_Slope.Value = zes.Info.Output(curSelected_Out - 1).equalizer.pQSlope(j - 1)
 
             chkFiltroEnable.Checked = zes.Info.Output(curSelected_Out - 1).pEnableFiltro
-            nudFreqFilter.Value = zes.Info.Output(curSelected_Out - 1).pFrecFiltro
+            If zes.Info.Output(curSelected_Out - 1).pFrecFiltro >= nudFreqFilter.Minimum And zes.Info.Output(curSelected_Out - 1).pFrecFiltro <= nudFreqFilter.Maximum Then
+                nudFreqFilter.Value = zes.Info.Output(curSelected_Out - 1).pFrecFiltro
+            End If
             tkbGainFilter.Value = zes.Info.Output(curSelected_Out - 1).pGainFiltro
 
             chkLimiterEnable.Checked = zes.Info.Output(curSelected_Out - 1).pEnableLim

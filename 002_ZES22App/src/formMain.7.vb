@@ -278,9 +278,9 @@ ByVal newBundle As UInt16, ByVal newChannel As Byte)
         If Not (locRB Is Nothing) Then
             For i As Integer = 0 To advMatrixLines.Count - 1
                 ' A line belongs to the selected input when its start Y equals that button's
-                ' vertical centre, as set by MatrixAdvancedMakeRouteLine. advMatrixLines and
+                ' vertical centre, rounded as MatrixAdvancedMakeRouteLine stores it. advMatrixLines and
                 ' advMatrixOutputsChk are indexed in step.
-                If CType(advMatrixLines.Item(i), PowerPacks.LineShape).Y1 = (locRB.Location.Y + (locRB.Height / 2)) Then
+                If CType(advMatrixLines.Item(i), PowerPacks.LineShape).Y1 = CInt(locRB.Location.Y + (locRB.Height / 2)) Then
                     CType(advMatrixLines.Item(i), PowerPacks.LineShape).BorderColor = Color.Navy
                     If CType(advMatrixLines.Item(i), PowerPacks.LineShape).Visible Then
                         CType(advMatrixLines.Item(i), PowerPacks.LineShape).BringToFront()

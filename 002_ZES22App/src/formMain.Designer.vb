@@ -1355,7 +1355,7 @@ Partial Class formMain
         '
         resources.ApplyResources(Me.nudEqInputFreq, "nudEqInputFreq")
         Me.nudEqInputFreq.ForeColor = System.Drawing.Color.Black
-        Me.nudEqInputFreq.Maximum = New Decimal(New Integer() {CONNECTION_UDP_PORT, 0, 0, 0})
+        Me.nudEqInputFreq.Maximum = New Decimal(New Integer() {24000, 0, 0, 0})
         Me.nudEqInputFreq.Minimum = New Decimal(New Integer() {3, 0, 0, 0})
         Me.nudEqInputFreq.Name = "nudEqInputFreq"
         Me.nudEqInputFreq.Value = New Decimal(New Integer() {3, 0, 0, 0})
@@ -2522,7 +2522,7 @@ Partial Class formMain
         '
         resources.ApplyResources(Me.nudEqOutputFreq, "nudEqOutputFreq")
         Me.nudEqOutputFreq.ForeColor = System.Drawing.Color.Black
-        Me.nudEqOutputFreq.Maximum = New Decimal(New Integer() {CONNECTION_UDP_PORT, 0, 0, 0})
+        Me.nudEqOutputFreq.Maximum = New Decimal(New Integer() {24000, 0, 0, 0})
         Me.nudEqOutputFreq.Minimum = New Decimal(New Integer() {3, 0, 0, 0})
         Me.nudEqOutputFreq.Name = "nudEqOutputFreq"
         Me.nudEqOutputFreq.Value = New Decimal(New Integer() {3, 0, 0, 0})
@@ -2602,7 +2602,7 @@ Partial Class formMain
         '
         resources.ApplyResources(Me.nudFreqFilter, "nudFreqFilter")
         Me.nudFreqFilter.ForeColor = System.Drawing.Color.Black
-        Me.nudFreqFilter.Maximum = New Decimal(New Integer() {CONNECTION_UDP_PORT, 0, 0, 0})
+        Me.nudFreqFilter.Maximum = New Decimal(New Integer() {24000, 0, 0, 0})
         Me.nudFreqFilter.Minimum = New Decimal(New Integer() {3, 0, 0, 0})
         Me.nudFreqFilter.Name = "nudFreqFilter"
         Me.nudFreqFilter.Value = New Decimal(New Integer() {3, 0, 0, 0})

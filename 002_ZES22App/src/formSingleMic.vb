@@ -179,8 +179,8 @@ Public Class formSingleMic
                 ' For a zero-length value this is ReDim to -1, which gives an empty array.
                 ReDim _selectedZones(value.Length - 1)
                 Array.Copy(value, _selectedZones, value.Length)
-                Call UpdateZonesLayout()
             End If
+            Call UpdateZonesLayout()
         End Set
     End Property
 
@@ -232,6 +232,8 @@ Public Class formSingleMic
         _connected = False
         _gotWord = False
         _talkReq = False
+        _evReq = False
+        _vapReq = False
         _localFlt = False
         _allZones = False
         _deviceUid = 0
