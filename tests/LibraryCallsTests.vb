@@ -29,4 +29,42 @@ Public Class LibraryCallsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CobranetVolumesOfTwoChannelsWaitingTogetherBothReachTheUnit()
+        Dim unit As New Unit("127.0.0.1", 0, "1.1.2", 2, 8)
+        unit.Start()
+        Dim zes As New ZES22()
+        Try
+            zes.foConnect("127.0.0.1", unit.Port)
+            unit.ReplyFault = 1
+            Threading.Thread.Sleep(200)
+            zes.foSetCm2Volume(True, 3, -20)
+            zes.foSetCm2Volume(True, 4, -10)
+            unit.ReplyFault = 0
+            Assert.True(FormMainDriver.WaitFor(Function() unit.Settings.CobranetInputGain(2) = -20 AndAlso unit.Settings.CobranetInputGain(3) = -10))
+        Finally
+            zes.pClose()
+            unit.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SettersReachTheUnitAfterEachCloseAndConnectAgain()
+        Dim unit As New Unit("127.0.0.1", 0, "1.1.2", 2, 8)
+        unit.Start()
+        Dim zes As New ZES22()
+        Try
+            ' Each close comes while the worker is still sending the volumes.
+            For round As Integer = 1 To 4
+                zes.foConnect("127.0.0.1", unit.Port)
+                For c As Byte = 1 To 16 : zes.foSetCm2Volume(True, c, -round) : Next
+                Assert.True(FormMainDriver.WaitFor(Function() unit.Settings.CobranetInputGain(0) = -round))
+                zes.pClose()
+            Next
+        Finally
+            zes.pClose()
+            unit.Close()
+        End Try
+    End Sub
+
 End Class

@@ -1010,7 +1010,7 @@ err:
     ''' Restores a preset file by queuing one set command per saved value and then a software reset.
     ''' The file must come from a unit with the same number of inputs; otherwise nothing is sent and
     ''' "state" is 2. expectedNumInputs receives the file's input count either way. "state" is 3
-    ''' when not connected and 7 when the file is missing.
+    ''' when not connected, 7 when the file is missing and 0 when it cannot be read.
     ''' </summary>
     Public Function foSetLoadFilePreset(ByVal filePath As String, Optional ByRef expectedNumInputs As Integer = 0) As Collection
         On Error Resume Next
@@ -1027,6 +1027,10 @@ err:
                 aStream.Close()
                 aStream = Nothing
                 binF = Nothing
+                If Err.Number <> 0 Then
+                    Ret.Add(ZES22_ERR_GENERICO, "state")
+                    Return Ret
+                End If
 
                 expectedNumInputs = temp_info.Data.num_entradas
 
@@ -2538,11 +2542,11 @@ err:
         Dim vapRequestsListTmp() As Integer = {}
         Dim gotWordsListTmp() As Integer = {}
 
-        Try
-            ' If the lock is not free within TIMEOUT, this reply is dropped. Because statusVer
-            ' stays unchanged, the next info poll asks again.
-            If Not (micsInfoAccessSemaphore.WaitOne(TIMEOUT)) Then Exit Sub
+        ' If the lock is not free within TIMEOUT, this reply is dropped. Because statusVer
+        ' stays unchanged, the next info poll asks again.
+        If Not (micsInfoAccessSemaphore.WaitOne(TIMEOUT)) Then Exit Sub
 
+        Try
             Array.Reverse(Comando, cmdPtr, 2) 'Microphone info command type
             Dim micsInfoCmdType As UInt16 = BitConverter.ToUInt16(Comando, cmdPtr)
             cmdPtr += 2
@@ -4011,7 +4015,7 @@ err:
     ''' resends use that copy. Collection indexes start at 1, so Item(1) is the oldest entry.
     ''' </summary>
     Private Sub send_Command_ZES22()
-        Static Occupied As Boolean = False
+        Dim Occupied As Boolean = False
         On Error Resume Next
         If Occupied Then Exit Sub
         Occupied = True
@@ -4058,7 +4062,7 @@ err:
     ''' Any other exception is swallowed so one failed send does not stop the queue.
     ''' </summary>
     Private Sub Main()
-        Static Stop_hebra As Boolean = False
+        Dim Stop_hebra As Boolean = False
 
         While Not (Stop_hebra) And Hebra Is Thread.CurrentThread
             Try
