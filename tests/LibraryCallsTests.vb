@@ -5,7 +5,7 @@ Imports ZES22Device
 Public Class LibraryCallsTests
 
     <Fact>
-    Public Sub AdauWritesToOtherRegistersWaitingTogetherAllReachTheUnit()
+    Public Sub WritesToOtherRegistersAndChannelsWaitingTogetherAllReachTheUnit()
         Dim unit As New Unit("127.0.0.1", 0, "1.1.2", 2, 8)
         unit.Start()
         Dim zes As New ZES22()
@@ -17,31 +17,12 @@ Public Class LibraryCallsTests
             zes.set_Reg_ADAU(16400, 11, 1)
             zes.set_Reg_ADAU(16401, 22, 1)
             zes.set_Reg_ADAU(16400, 33, 2)
-            unit.ReplyFault = 0
-            Dim deadline As Date = Date.Now.AddSeconds(5)
-            Do While unit.Adau.Count < 3 AndAlso Date.Now < deadline
-                Threading.Thread.Sleep(20)
-            Loop
-            Assert.Equal({11, 22, 33}, {unit.Adau(65536 + 16400), unit.Adau(65536 + 16401), unit.Adau(131072 + 16400)})
-        Finally
-            zes.pClose()
-            unit.Close()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub CobranetVolumesOfTwoChannelsWaitingTogetherBothReachTheUnit()
-        Dim unit As New Unit("127.0.0.1", 0, "1.1.2", 2, 8)
-        unit.Start()
-        Dim zes As New ZES22()
-        Try
-            zes.foConnect("127.0.0.1", unit.Port)
-            unit.ReplyFault = 1
-            Threading.Thread.Sleep(200)
             zes.foSetCm2Volume(True, 3, -20)
             zes.foSetCm2Volume(True, 4, -10)
             unit.ReplyFault = 0
-            Assert.True(FormMainDriver.WaitFor(Function() unit.Settings.CobranetInputGain(2) = -20 AndAlso unit.Settings.CobranetInputGain(3) = -10))
+            Assert.True(FormMainDriver.WaitFor(Function() unit.Adau.Count = 3 AndAlso unit.Settings.CobranetInputGain(3) = -10))
+            Assert.Equal({11, 22, 33}, {unit.Adau(65536 + 16400), unit.Adau(65536 + 16401), unit.Adau(131072 + 16400)})
+            Assert.Equal(-20, CInt(unit.Settings.CobranetInputGain(2)))
         Finally
             zes.pClose()
             unit.Close()

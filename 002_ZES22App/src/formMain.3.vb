@@ -498,9 +498,16 @@ salir:
             If Automatico Then Exit Sub
 
             tmrRefresco.Stop()
-            ' Any state other than 1 is reported as a model mismatch. The message shows numero
-            ' inputs and 4 - numero outputs, e.g. 1 gives 1 x 3.
-            If zes.foSetLoadFilePreset(OpenFileDialog.FileName, numero)("state") <> 1 Then
+            ' State 2 is a model mismatch: the message shows numero inputs and 4 - numero
+            ' outputs, e.g. 1 gives 1 x 3. Any other state but 1, or an error, is a failed load.
+            Dim estado As Byte = zes.foSetLoadFilePreset(OpenFileDialog.FileName, numero)("state")
+            If estado <> ZES22_ERR_OK And estado <> ZES22_ERR_PARAM Then
+                If currLang = "es-ES" Then
+                    MsgBox("No se ha podido cargar la configuración seleccionada.", MsgBoxStyle.Exclamation, Me.Text)
+                Else
+                    MsgBox("Selected configuration could not be loaded.", MsgBoxStyle.Exclamation, Me.Text)
+                End If
+            ElseIf estado <> 1 Then
                 If currLang = "es-ES" Then
                     MsgBox("Para poder cargar esta configuración," & vbNewLine _
                      & "debe cambiar el modelo a " & numero.ToString & " entradas x " _
