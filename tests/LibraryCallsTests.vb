@@ -36,7 +36,7 @@ Public Class LibraryCallsTests
         Dim zes As New ZES22()
         Try
             ' Each close comes while the worker is still sending the volumes.
-            For round As Integer = 1 To 4
+            For Each round As Integer In {1, 2, 3, 4}
                 zes.foConnect("127.0.0.1", unit.Port)
                 For c As Byte = 1 To 16 : zes.foSetCm2Volume(True, c, -round) : Next
                 Assert.True(FormMainDriver.WaitFor(Function() unit.Settings.CobranetInputGain(0) = -round))
