@@ -507,7 +507,7 @@ salir:
                 Else
                     MsgBox("Selected configuration could not be loaded.", MsgBoxStyle.Exclamation, Me.Text)
                 End If
-            ElseIf estado <> 1 Then
+            ElseIf estado = ZES22_ERR_PARAM Then
                 If currLang = "es-ES" Then
                     MsgBox("Para poder cargar esta configuración," & vbNewLine _
                      & "debe cambiar el modelo a " & numero.ToString & " entradas x " _
