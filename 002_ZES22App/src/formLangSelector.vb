@@ -5,7 +5,7 @@ Public Class formLangSelector
     Public Const english_id As String = "en-GB"
     Public Const spanish_id As String = "es-ES"
 
-    Private autoClose As String = False
+    Private autoClose As Boolean = False
 
     Sub New()
 
@@ -15,11 +15,11 @@ Public Class formLangSelector
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), "config.ini")
+        Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), formMain.INI_FILENAME)
         Dim value As String = Nothing
         ' With no language saved the dialog stays open for the user's choice. Any value other
         ' than the two IDs falls back to English.
-        If Not formMain.IniFileGetKey(ini, "APPCONFIG", "lang", value) Then
+        If Not formMain.IniFileGetKey(ini, formMain.INI_SECTION, formMain.INI_KEY_LANGUAGE, value) Then
             Exit Sub
         Else
             If value <> spanish_id And value <> english_id Then
@@ -61,9 +61,9 @@ Public Class formLangSelector
 
         On Error Resume Next
 
-        Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), "config.ini")
+        Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), formMain.INI_FILENAME)
         ' The choice is saved before the main window opens, so the next start skips this dialog.
-        formMain.IniFileSetKey(ini, "APPCONFIG", "lang", spanish_id)
+        formMain.IniFileSetKey(ini, formMain.INI_SECTION, formMain.INI_KEY_LANGUAGE, spanish_id)
         Dim form As New formMain(spanish_id)
         form.Show()
         Me.Close()
@@ -74,8 +74,8 @@ Public Class formLangSelector
 
         On Error Resume Next
 
-        Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), "config.ini")
-        formMain.IniFileSetKey(ini, "APPCONFIG", "lang", english_id)
+        Dim ini As String = Path.Combine(Path.GetFullPath(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath)), formMain.INI_FILENAME)
+        formMain.IniFileSetKey(ini, formMain.INI_SECTION, formMain.INI_KEY_LANGUAGE, english_id)
         Dim form As New formMain(english_id)
         form.Show()
         Me.Close()
