@@ -100,7 +100,7 @@ Public Class formAdauTool
 
 #End Region '>> Fin de la región Control_Recepción_Datos
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formAdauTool_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Para que no entren valores en los campos hasta que se realice la conexión.
         pComandos.Enabled = False

@@ -35,7 +35,7 @@ Partial Public Class formMain
     ''' </summary>
     Private lastVolEdition As Date = New Date(0)
     ''' <summary>
-    ''' The semaphore starts with no free count. It is released only in Form1_Load, after
+    ''' The semaphore starts with no free count. It is released only in formMain_Load, after
     ''' volDelayedSend has been allocated, so no scroll handler can write to the array before it
     ''' exists.
     ''' </summary>
@@ -45,7 +45,7 @@ Partial Public Class formMain
     Private modelName As String = "ZES22"
 
     ''' <summary>
-    ''' English defaults. Form1_Load overwrites them for the current language.
+    ''' English defaults. formMain_Load overwrites them for the current language.
     ''' </summary>
     Private strNoneText As String = "<None>"
     Private strPhysIn As String = "Physical In "
@@ -84,11 +84,11 @@ Partial Public Class formMain
         Me.rbConfigMode.Visible = False
     End Sub
 
-    Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub formMain_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         Me.Automatico = False
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub formMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' Each cleanup step runs even if an earlier one fails, for example if closing the
         ' connection throws.
         On Error Resume Next
@@ -103,7 +103,7 @@ Partial Public Class formMain
         Me.DestroyMICSform()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub formMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim directorioActual As String = System.IO.Path.GetDirectoryName(Application.ExecutablePath)
         directorioActual = System.IO.Path.GetFullPath(directorioActual)
@@ -546,7 +546,7 @@ Partial Public Class formMain
         Me.tmrRefresco.Start()
     End Sub
 
-    Private Sub nudAddr_bundleTXPrio_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudAddr_bundlePrioTX.ValueChanged
+    Private Sub nudAddr_bundlePrioTX_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudAddr_bundlePrioTX.ValueChanged
         On Error Resume Next
         If Me.Automatico Then
             Return
@@ -565,7 +565,7 @@ Partial Public Class formMain
         End If
     End Sub
 
-    Private Sub nudAddr_bundleRXPrio_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudAddr_bundlePrioRX.ValueChanged
+    Private Sub nudAddr_bundlePrioRX_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles nudAddr_bundlePrioRX.ValueChanged
         On Error Resume Next
         If Me.Automatico Then
             Return

@@ -642,7 +642,7 @@ salir:
 
     End Sub
 
-    Private Sub SelecccionIdioma(sender As Object, e As EventArgs) _
+    Private Sub SeleccionIdioma(sender As Object, e As EventArgs) _
     Handles btnLanguage.Click
 
         On Error Resume Next
@@ -769,7 +769,7 @@ salir:
 
     End Sub
 
-    Private Sub dgOutputSubmaps_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgCobranetAdvOutputs.CellValueChanged
+    Private Sub dgCobranetAdvOutputs_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles dgCobranetAdvOutputs.CellValueChanged
 
         ' Any error skips to Salir so the refresh timer always restarts.
         On Error GoTo Salir
@@ -921,7 +921,7 @@ Salir:
 
     End Sub
 
-    Private Sub rbMatrixAdvIn1_CheckedChanged(sender As Object, e As EventArgs) Handles rbMatrixAdvIn1.CheckedChanged, rbMatrixAdvIn9.CheckedChanged, rbMatrixAdvIn8.CheckedChanged, rbMatrixAdvIn7.CheckedChanged, rbMatrixAdvIn6.CheckedChanged, rbMatrixAdvIn5.CheckedChanged, rbMatrixAdvIn4.CheckedChanged, rbMatrixAdvIn3.CheckedChanged, rbMatrixAdvIn2.CheckedChanged, rbMatrixAdvIn12.CheckedChanged, rbMatrixAdvIn11.CheckedChanged, rbMatrixAdvIn10.CheckedChanged
+    Private Sub rbMatrixAdvIn_CheckedChanged(sender As Object, e As EventArgs) Handles rbMatrixAdvIn1.CheckedChanged, rbMatrixAdvIn9.CheckedChanged, rbMatrixAdvIn8.CheckedChanged, rbMatrixAdvIn7.CheckedChanged, rbMatrixAdvIn6.CheckedChanged, rbMatrixAdvIn5.CheckedChanged, rbMatrixAdvIn4.CheckedChanged, rbMatrixAdvIn3.CheckedChanged, rbMatrixAdvIn2.CheckedChanged, rbMatrixAdvIn12.CheckedChanged, rbMatrixAdvIn11.CheckedChanged, rbMatrixAdvIn10.CheckedChanged
         If sistemaIniciado Then UpdateAdvancedMatrixSelectedSource()
     End Sub
 End Class

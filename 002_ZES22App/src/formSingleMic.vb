@@ -380,11 +380,11 @@ Public Class formSingleMic
         End If
     End Sub
 
-    Private Sub btnWORD_Click(sender As Object, e As EventArgs) Handles btnACCEPT.Click
+    Private Sub btnACCEPT_Click(sender As Object, e As EventArgs) Handles btnACCEPT.Click
         RaiseEvent evWordRequestResponse(_deviceAddr, True)
     End Sub
 
-    Private Sub btnBUSY_Click(sender As Object, e As EventArgs) Handles btnDENY.Click
+    Private Sub btnDENY_Click(sender As Object, e As EventArgs) Handles btnDENY.Click
         RaiseEvent evWordRequestResponse(_deviceAddr, False)
     End Sub
 End Class
