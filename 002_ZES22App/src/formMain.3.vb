@@ -324,7 +324,7 @@ salir:
         On Error Resume Next
 
         Dim dr As DialogResult
-        Dim type As String = String.Empty
+        Dim caption As String = String.Empty
         Dim mess As String = String.Empty
 
         If Automatico Then Exit Sub
@@ -337,20 +337,20 @@ salir:
         ' spin clicks asks once.
         If (Date.Now - lastVLANEdition).TotalMilliseconds > 5000 Then
             If currLang = "es-ES" Then
-                type = "Advertencia"
+                caption = "Advertencia"
                 mess = "Cambiar la configuración VLAN de datos podría producir una pérdida de conexión " _
                 & "con el equipo." _
                 & vbNewLine & vbNewLine _
                 & "Desea continuar?"
             Else
-                type = "Warning"
+                caption = "Warning"
                 mess = "Editing the VLAN configuration for data communications could result in a loss " _
                 & "of connection with the device." _
                 & vbNewLine & vbNewLine _
                 & "Are you sure to continue?"
             End If
             dr = MessageBox.Show(mess, _
-                   type, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                   caption, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
             If dr <> Windows.Forms.DialogResult.OK Then
 
                 If currLang = "es-ES" Then
@@ -489,7 +489,7 @@ salir:
 
         On Error Resume Next
 
-        Dim numero As Integer = 0
+        Dim presetInputs As Integer = 0
 
         If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
 
@@ -498,9 +498,9 @@ salir:
             If Automatico Then Exit Sub
 
             tmrRefresco.Stop()
-            ' State 2 is a model mismatch: the message shows numero inputs and 4 - numero
+            ' State 2 is a model mismatch: the message shows presetInputs inputs and 4 - presetInputs
             ' outputs, e.g. 1 gives 1 x 3. Any other state but 1, or an error, is a failed load.
-            Dim estado As Byte = zes.foSetLoadFilePreset(OpenFileDialog.FileName, numero)("state")
+            Dim estado As Byte = zes.foSetLoadFilePreset(OpenFileDialog.FileName, presetInputs)("state")
             If estado <> ZES22_ERR_OK And estado <> ZES22_ERR_PARAM Then
                 If currLang = "es-ES" Then
                     MsgBox("No se ha podido cargar la configuración seleccionada.", MsgBoxStyle.Exclamation, Me.Text)
@@ -510,13 +510,13 @@ salir:
             ElseIf estado = ZES22_ERR_PARAM Then
                 If currLang = "es-ES" Then
                     MsgBox("Para poder cargar esta configuración," & vbNewLine _
-                     & "debe cambiar el modelo a " & numero.ToString & " entradas x " _
-                     & (4 - numero).ToString & " salidas.", _
+                     & "debe cambiar el modelo a " & presetInputs.ToString & " entradas x " _
+                     & (4 - presetInputs).ToString & " salidas.", _
                       MsgBoxStyle.Information, Me.Text)
                 Else
                     MsgBox("To be able to load selected configuration," & vbNewLine _
-                     & "device model must be set to " & numero.ToString & " inputs x " _
-                     & (4 - numero).ToString & " outputs.", _
+                     & "device model must be set to " & presetInputs.ToString & " inputs x " _
+                     & (4 - presetInputs).ToString & " outputs.", _
                       MsgBoxStyle.Information, Me.Text)
                 End If
             Else

@@ -271,7 +271,7 @@ errProc:
 
     Private Sub tmrConectado_Tick(sender As Object, e As EventArgs) Handles tmrConectado.Tick
 
-        Static Visible As Boolean = False
+        Static blinkOn As Boolean = False
 
         Try
             If zes Is Nothing Or changingModelRunning Then
@@ -294,8 +294,8 @@ errProc:
             If Not (zes Is Nothing) AndAlso zes.Sinc_Connect And Not changingModelRunning Then
                 ' Toggling a static flag on each tick blinks the label between two greens while
                 ' connected.
-                Visible = Not Visible
-                If Visible Then
+                blinkOn = Not blinkOn
+                If blinkOn Then
                     lblLink.BackColor = Color.PaleGreen
                 Else
                     lblLink.BackColor = Color.LimeGreen
