@@ -137,7 +137,7 @@ Partial Public Class formMain
 
         RectangleShapes = New ArrayList(New RectangleShape() {RectangleShape1, RectangleShape2, RectangleShape3, RectangleShape4, RectangleShape5, RectangleShape6, RectangleShape7, RectangleShape8})
 
-        If (Me.IniFileGetKey(fichIni, INI_SECTION, INI_KEY_IP, sValue)) Then
+        If (IniFileGetKey(fichIni, INI_SECTION, INI_KEY_IP, sValue)) Then
             sValue = sValue.Trim()
             If ((sValue.Length > 4) And (sValue.Length < 16)) Then
                 Me.txtIP.Text = sValue
@@ -147,7 +147,7 @@ Partial Public Class formMain
         ' The address rule of txtIP_TextChanged also holds for the text the form starts with.
         txtIP_TextChanged(txtIP, EventArgs.Empty)
 
-        If Me.IniFileGetKey(fichIni, INI_SECTION, INI_KEY_CONTROL_MODE, sValue) Then
+        If IniFileGetKey(fichIni, INI_SECTION, INI_KEY_CONTROL_MODE, sValue) Then
             ' Four spellings, English and Spanish, select advanced control. Any other value leaves
             ' the designer default.
             If sValue.Trim().ToLower() = "full" Or sValue.Trim().ToLower() = "completo" Or sValue.Trim().ToLower = "advanced" Or sValue.Trim().ToLower = "avanzado" Then
@@ -155,8 +155,8 @@ Partial Public Class formMain
             End If
         End If
 
-        Dim iniModelExists As Boolean = Me.IniFileGetKey(fichIni, INI_SECTION, INI_KEY_MODEL, sValue)
-        Dim iniIconExists As Boolean = Me.IniFileGetKey(fichIni, INI_SECTION, INI_KEY_ICON, sIcon)
+        Dim iniModelExists As Boolean = IniFileGetKey(fichIni, INI_SECTION, INI_KEY_MODEL, sValue)
+        Dim iniIconExists As Boolean = IniFileGetKey(fichIni, INI_SECTION, INI_KEY_ICON, sIcon)
 
         ' A custom model name is used only when an icon key is also present. A missing icon file
         ' hides the icon instead of throwing.
@@ -173,7 +173,7 @@ Partial Public Class formMain
 
         Dim v As String() = Application.ProductVersion.Split(New Char() {"."c})
         If v.Length = 4 Then
-            Me.Text = Me.modelName & "App v" & v(0).ToString() & "." & v(1).ToString()
+            Me.Text = Me.modelName & "App v" & v(0) & "." & v(1)
         Else
             Me.Text = Me.modelName & "App v" & Application.ProductVersion
         End If

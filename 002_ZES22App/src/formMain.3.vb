@@ -155,8 +155,6 @@ Partial Public Class formMain
             ' fires; while the flag is set, further radio changes are ignored.
             SetFormItemsEnable(False)
             ActualizaModelo(in_new, out_new, True)
-            ' Eight seconds, the same span as the tmrExitChangeModel interval set below.
-            Dim exitTime As DateTime = DateTime.Now.AddSeconds(8)
             ' The input count is sent before the software reset, with a short pause between, so
             ' the unit is asked to restart only after the new model has gone out.
             zes.foSetNumInputs(in_new)
@@ -562,9 +560,9 @@ salir:
 
         ' Toggles the setting: sends 0 when local priority is first now, 1 otherwise.
         If zes.Info.Prio.local_prio_first = True Then
-            zes.foSetLocalPriorityFirst(Convert.ToByte(0))
+            zes.foSetLocalPriorityFirst(0)
         Else
-            zes.foSetLocalPriorityFirst(Convert.ToByte(1))
+            zes.foSetLocalPriorityFirst(1)
         End If
 
     End Sub
@@ -883,7 +881,7 @@ Salir:
         If zes Is Nothing OrElse Not zes.Sinc_Connect Then Exit Sub
 
         For i As Integer = 0 To advMatrixInputsRb.Count - 1
-            If CBool(advMatrixInputsRb(i).Checked) Then
+            If advMatrixInputsRb(i).Checked Then
                 selInput = i
                 Exit For
             End If

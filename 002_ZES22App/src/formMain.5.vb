@@ -26,14 +26,9 @@ Partial Public Class formMain
 
         Dim permiteCambioGain As Boolean
 
-        Dim tsTiempoMarcado As TimeSpan
-        Dim dTiempoMarcado As Double
-
-        tsTiempoMarcado = DateTime.Now - lastVolEdition
-        dTiempoMarcado = tsTiempoMarcado.TotalMilliseconds
         ' Gain trackbars are not overwritten until 2000 ms after the last local volume edit. A
         ' tick 1.5 s after an edit leaves the slider where the user put it.
-        permiteCambioGain = dTiempoMarcado > 2000
+        permiteCambioGain = (DateTime.Now - lastVolEdition).TotalMilliseconds > 2000
 
         'evitando reentrada
         Static actualizando As Boolean = False

@@ -727,9 +727,7 @@ UnlockControls:
 
         Dim IP_Address As Net.IPAddress = Nothing
         Dim IP_Port As UInt16
-        Dim ipData() As String = New String() {}
-
-        ipData = ip.Split(":"c)
+        Dim ipData() As String = ip.Split(":"c)
 
         If (ipData.Length <= 0) Or (ipData.Length > 2) Then
             Return False
