@@ -80,7 +80,7 @@ Public Class formCobranetExtraConfig
         nudConductorPriority.Tag = Date.Now
         ' State 2: firmware 1.0.6 or older; 3: not connected. The refresh then shows the unit's value again.
         Select Case zes.foSetCobranetConductorPriority(CByte(nudConductorPriority.Value))("state")
-            Case 2
+            Case ZES22.ZES22_ERR_PARAM
                 lblPriorityState.Text = If(spanish, "El firmware del equipo (1.0.6 o anterior) no permite cambiarla", "The unit's firmware (1.0.6 or older) cannot change it")
             Case 3
                 lblPriorityState.Text = If(spanish, "Equipo no conectado", "Unit not connected")

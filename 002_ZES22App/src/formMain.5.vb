@@ -1,6 +1,5 @@
 #Region "Imports"
 
-Imports ZES22App.configParams
 Imports System.Math
 
 #End Region
@@ -307,24 +306,24 @@ Partial Public Class formMain
         ' Only es-ES gets Spanish text. A state outside 0..3 leaves the previous text in place.
         If (currLang = "es-ES") Then
             Select Case (zes.Info.Data.SENSE_24V_State)
-                Case 0
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_OK
                     lbl24VState.Text = "Ok"
-                Case 1
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_CORTO
                     lbl24VState.Text = "Corto"
-                Case 2
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_ABIERTO
                     lbl24VState.Text = "Abierto"
-                Case 3
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_ERROR_INTERNO
                     lbl24VState.Text = "Error Interno"
             End Select
         Else
             Select Case zes.Info.Data.SENSE_24V_State
-                Case 0
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_OK
                     lbl24VState.Text = "Ok"
-                Case 1
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_CORTO
                     lbl24VState.Text = "Short"
-                Case 2
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_ABIERTO
                     lbl24VState.Text = "Open"
-                Case 3
+                Case MELDAREL.Device.ZES22.MAN_24V_STATE_ERROR_INTERNO
                     lbl24VState.Text = "Internal error"
             End Select
         End If
@@ -456,11 +455,11 @@ ErrorControl:
 
         ' sysStatusFlags bits are 1 FLT, 2 EMG, 4 power FLT, 8 EMSG and 16 AMSG. A nonzero result
         ' converts to True.
-        checkSysEMG.Checked = (zes.Info.Mics.sysStatusFlags And 2)
-        checkSysFLT.Checked = (zes.Info.Mics.sysStatusFlags And 1)
-        checkSysEMSG.Checked = (zes.Info.Mics.sysStatusFlags And 8)
-        checkSysAMSG.Checked = (zes.Info.Mics.sysStatusFlags And 16)
-        checkPwrFLT.Checked = (zes.Info.Mics.sysStatusFlags And 4)
+        checkSysEMG.Checked = (zes.Info.Mics.sysStatusFlags And MELDAREL.Device.ZES22.MIC_SYS_STATUS_FLAGS.EMG)
+        checkSysFLT.Checked = (zes.Info.Mics.sysStatusFlags And MELDAREL.Device.ZES22.MIC_SYS_STATUS_FLAGS.FLT)
+        checkSysEMSG.Checked = (zes.Info.Mics.sysStatusFlags And MELDAREL.Device.ZES22.MIC_SYS_STATUS_FLAGS.EMSG)
+        checkSysAMSG.Checked = (zes.Info.Mics.sysStatusFlags And MELDAREL.Device.ZES22.MIC_SYS_STATUS_FLAGS.AMSG)
+        checkPwrFLT.Checked = (zes.Info.Mics.sysStatusFlags And MELDAREL.Device.ZES22.MIC_SYS_STATUS_FLAGS.FLT_PWR)
     End Sub
 
     ''' <summary>
