@@ -1,7 +1,5 @@
-Imports System.Deployment.Application
 Imports System.Runtime.InteropServices
 Imports System.Security.Permissions
-Imports System.Collections
 Imports System.Threading
 
 Partial Public Class formMain
