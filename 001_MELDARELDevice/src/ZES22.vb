@@ -311,11 +311,6 @@ Public Class ZES22
     Private Const GPIO_8 As Integer = 2 ^ 14
     Private Const GPIO_9 As Integer = 2 ^ 0
     Private Const GPIO_10 As Integer = 2 ^ 2
-    ''' <summary>
-    ''' GPIO_11 (16) is also used as the number of GPIO lines and CobraNet channels. GPIO_8 (16384)
-    ''' serves as the lowest ADAU register address, and GPIO_12 (64) as the CobraNet meter payload
-    ''' size. Changing these masks changes those limits too.
-    ''' </summary>
     Private Const GPIO_11 As Integer = 2 ^ 4
     Private Const GPIO_12 As Integer = 2 ^ 6
     Private Const GPIO_13 As Integer = 2 ^ 8
@@ -410,9 +405,9 @@ Public Class ZES22
         ReDim ZES22_Info.Cobranet.ucCM2_TxSubMap(4, 8)
         ReDim ZES22_Info.Cobranet.ucCM2_RxSubMap(8, 8)
         ReDim ZES22_Info.Cobranet.ucCM2_Salida(16)
-        ' GPIO_11 - 1 gives exactly 16 entries, the length procesa_ZES22_Info requires.
-        ReDim ZES22_Info.Cobranet.scCM2_inputGain(GPIO_11 - 1)
-        ReDim ZES22_Info.Cobranet.scCM2_outputGain(GPIO_11 - 1)
+        ' An upper bound of 15 gives exactly 16 entries, the length procesa_ZES22_Info requires.
+        ReDim ZES22_Info.Cobranet.scCM2_inputGain(15)
+        ReDim ZES22_Info.Cobranet.scCM2_outputGain(15)
 
         ReDim ZES22_Info.Serial.uart_usSerialMode(3)
         ReDim ZES22_Info.Serial.uart_ucSerialSpeed(3)
@@ -431,8 +426,8 @@ Public Class ZES22
         ReDim ZES22_Info.Data.Mute(4)
         ReDim ZES22_Info.Data.boost(4)
         ReDim ZES22_Info.Data.att(4)
-        ReDim ZES22_Info.Data.Errores(32)
-        ReDim ZES22_Info.Data.Log(50, 1)
+        ReDim ZES22_Info.Data.Errores(NUM_ZES22_ERR)
+        ReDim ZES22_Info.Data.Log(SIZE_LOG_ZES22, 1)
 
         ReDim ZES22_Info.Input(4)
         ReDim ZES22_Info.Output(4)
@@ -449,10 +444,10 @@ Public Class ZES22
             ReDim ZES22_Info.Output(nS).equalizer.pQSlope(7)
         Next
 
-        ReDim vumetros_cobranet.inputPeak(GPIO_11 - 1)
-        ReDim vumetros_cobranet.inputRMS(GPIO_11 - 1)
-        ReDim vumetros_cobranet.outputPeak(GPIO_11 - 1)
-        ReDim vumetros_cobranet.outputRMS(GPIO_11 - 1)
+        ReDim vumetros_cobranet.inputPeak(15)
+        ReDim vumetros_cobranet.inputRMS(15)
+        ReDim vumetros_cobranet.outputPeak(15)
+        ReDim vumetros_cobranet.outputRMS(15)
 
         ' Only column 1 of rows 0–16 is filled.
         ZES22_STRING_ERR(0, 1) = "RAM no encontrada ó corrupta ETX"
@@ -571,9 +566,9 @@ Public Class ZES22
                     Hebra.Start()
                 End If
 
-                Ret.Add(UDP_GET, "state")
+                Ret.Add(ZES22_ERR_OK, "state")
             Else
-                Ret.Add(UDP_SET, "state")
+                Ret.Add(ZES22_ERR_PARAM, "state")
             End If
         Catch
             If Ret Is Nothing Then Ret = New Collection
@@ -635,7 +630,7 @@ Public Class ZES22
 
         If output > 8 Then
             'Fuente
-            If output > GPIO_11 Then
+            If output > 16 Then
                 Ret.Add(ZES22_ERR_PARAM, "state")
                 Return Ret
             End If
@@ -748,7 +743,7 @@ Public Class ZES22
         End If
 
         'Check Gain
-        If gain > 0 Or gain < MIN_GAIN Then
+        If gain > MAX_GAIN Or gain < MIN_GAIN Then
             Ret.Add(ZES22_ERR_PARAM, "state")
             Return Ret
         End If
@@ -789,7 +784,7 @@ Public Class ZES22
         Dim paramToSend() As Byte
 
         'Check ID
-        If id < 1 Or id > GPIO_11 Then
+        If id < 1 Or id > 16 Then
             Ret.Add(ZES22_ERR_PARAM, "state")
             Return Ret
         End If
@@ -829,7 +824,7 @@ Public Class ZES22
         Dim paramToSend() As Byte
 
         'Check ID
-        If id < 1 Or id > GPIO_11 Then
+        If id < 1 Or id > 16 Then
             Ret.Add(ZES22_ERR_PARAM, "state")
             Return Ret
         End If
@@ -1080,7 +1075,7 @@ err:
 
                     ' Outputs 1–16 each receive their saved source. The RX table follows with 8
                     ' bundles and the TX table with 4, each bundle with 8 submaps.
-                    For nS = 1 To GPIO_11
+                    For nS = 1 To 16
                         foSetOutput(nS, temp_info.Cobranet.ucCM2_Salida(nS - 1))
                     Next nS
                     For nS = 1 To 8
@@ -1096,7 +1091,7 @@ err:
                         Next nE
                     Next nS
 
-                    For nS = 1 To GPIO_11
+                    For nS = 1 To 16
                         foSetGPIO_IO(nS, temp_info.Data.config_gpio(nS - 1), temp_info.Data.level_gpio(nS - 1))
                         ' Output state is restored only for lines not configured as inputs.
                         If Not temp_info.Data.config_gpio(nS - 1) Then
@@ -2198,7 +2193,7 @@ err:
         End If
 
         'Check Gain
-        If gain < MIN_GAIN Or gain > 0 Then
+        If gain < MIN_GAIN Or gain > MAX_GAIN Then
             Ret.Add(ZES22_ERR_PARAM, "state")
             Return Ret
         End If
@@ -2249,7 +2244,7 @@ err:
         End If
 
         'Check Gain
-        If gain < MIN_GAIN Or gain > 0 Then
+        If gain < MIN_GAIN Or gain > MAX_GAIN Then
             Ret.Add(ZES22_ERR_PARAM, "state")
             Return Ret
         End If
@@ -2896,7 +2891,7 @@ err:
         Dim paramToSend(2) As Byte
 
         'Check ID
-        If chNum < 1 Or chNum > GPIO_11 Or gain < MIN_GAIN Then
+        If chNum < 1 Or chNum > 16 Or gain < MIN_GAIN Then
             Ret.Add(ZES22_ERR_PARAM, "state")
             Return Ret
         End If
@@ -2984,7 +2979,7 @@ err:
         Dim auxRegADAU(2) As Byte
 
         'Check dirección
-        If address < GPIO_8 Or address > 16634 Then
+        If address < 16384 Or address > 16634 Then
             Ret = ZES22_ERR_PARAM
             get_Reg_ADAU = Ret
             Exit Function
@@ -3013,7 +3008,7 @@ err:
         Dim auxRegADAU(3) As Byte
 
         'Check dirección
-        If address < GPIO_8 Or address > 16634 Then
+        If address < 16384 Or address > 16634 Then
             Ret = ZES22_ERR_PARAM
             set_Reg_ADAU = Ret
             Exit Function
@@ -3431,7 +3426,7 @@ err:
         nPtr += 2
 
         'LOGS
-        For n = 0 To 49
+        For n = 0 To SIZE_LOG_ZES22 - 1
             ' Fifty (code, detail) pairs at bytes 190–289. Log has 51 rows, and fsGetZES22Log
             ' stops at the first code of 255.
             ZES22_Info.Data.Log(n, 0) = Comando(nPtr)
@@ -3554,7 +3549,7 @@ err:
         nPtr += 8
 
         'Error Inputs
-        For n = 0 To 31
+        For n = 0 To NUM_ZES22_ERR - 1
             ZES22_Info.Data.Errores(n) = Comando(nPtr)
             nPtr += 1
         Next n
@@ -3563,7 +3558,7 @@ err:
         ZES22_Info.Data.Version = Chr(Comando(nPtr)) & Chr(Comando(nPtr + 1)) & Chr(Comando(nPtr + 2)) & Chr(Comando(nPtr + 3)) & Chr(Comando(nPtr + 4))
         ' The version field is six bytes (406–411), but only the first five become the string. The
         ' firmware checks below depend on this string.
-        nPtr += (3 * 2)
+        nPtr += 6
 
         'Temperaturas
         ZES22_Info.Data.NTC_Temp = Comando(nPtr)
@@ -3584,7 +3579,7 @@ err:
 
         ' read_GPIO (bytes 416–417) holds the live levels of the 16 lines. ext_gpio(0), (1) and
         ' (2) hold configuration, active level and output state, using the same bit layout.
-        For n = 0 To GPIO_11 - 1
+        For n = 0 To 15
             Select Case n
                 Case 0
                     GPIO_MASK = GPIO_1
@@ -3872,13 +3867,13 @@ err:
         Next
 
         'Redimensionamos los vectores necesarios en caso de leer un fw antiguo o reseteado
-        If ZES22_Info.Cobranet.scCM2_inputGain Is Nothing Then ReDim ZES22_Info.Cobranet.scCM2_inputGain(GPIO_11 - 1)
-        If ZES22_Info.Cobranet.scCM2_outputGain Is Nothing Then ReDim ZES22_Info.Cobranet.scCM2_outputGain(GPIO_11 - 1)
+        If ZES22_Info.Cobranet.scCM2_inputGain Is Nothing Then ReDim ZES22_Info.Cobranet.scCM2_inputGain(15)
+        If ZES22_Info.Cobranet.scCM2_outputGain Is Nothing Then ReDim ZES22_Info.Cobranet.scCM2_outputGain(15)
 
         ' Both gain arrays must have exactly 16 entries before the loops below index them. A
         ' structure restored from an older image may have Nothing or another length.
-        If ZES22_Info.Cobranet.scCM2_inputGain.Length <> GPIO_11 Then ReDim ZES22_Info.Cobranet.scCM2_inputGain(GPIO_11 - 1)
-        If ZES22_Info.Cobranet.scCM2_outputGain.Length <> GPIO_11 Then ReDim ZES22_Info.Cobranet.scCM2_outputGain(GPIO_11 - 1)
+        If ZES22_Info.Cobranet.scCM2_inputGain.Length <> 16 Then ReDim ZES22_Info.Cobranet.scCM2_inputGain(15)
+        If ZES22_Info.Cobranet.scCM2_outputGain.Length <> 16 Then ReDim ZES22_Info.Cobranet.scCM2_outputGain(15)
         ' Firmware 1.0.4 or later sends a 7-byte ASCII bootloader version, then 16 input and 16
         ' output CobraNet gains.
         If j1 >= j2 Then
@@ -3921,7 +3916,7 @@ err:
 
         ' The mic summary is a 16-bit device count and a 16-bit status version, followed by 16
         ' skipped bytes.
-        If (nPtr + (2 + 2 + GPIO_11)) <= Comando.Length Then
+        If (nPtr + (2 + 2 + 16)) <= Comando.Length Then
             Array.Reverse(Comando, nPtr, 2)
             devicesCountTmp = BitConverter.ToUInt16(Comando, nPtr)
             nPtr += 2
@@ -3932,7 +3927,7 @@ err:
             nPtr += 2
 
 
-            nPtr += GPIO_11
+            nPtr += 16
 
         Else
             devicesCountTmp = 0
@@ -3986,7 +3981,7 @@ err:
     Private Sub procesa_ZES22_Cobranet_Vumeters(ByVal Comando() As Byte)
         Dim cmdPtr As UInt16 = 8
         Dim n As UInt16
-        If Comando.Length - cmdPtr < GPIO_12 Then Exit Sub
+        If Comando.Length - cmdPtr < 64 Then Exit Sub
         'Fill Command
         For n = 0 To 15
             vumetros_cobranet.inputPeak(n) = myCSByte(Comando(cmdPtr))
