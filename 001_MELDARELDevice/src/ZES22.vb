@@ -1258,13 +1258,13 @@ err:
         Return Ret
     End Function
 
-    Public Function foSetLocalPriorityFirst(ByVal submap As Byte) As Collection
+    Public Function foSetLocalPriorityFirst(ByVal localFirst As Byte) As Collection
         On Error Resume Next
         Dim Ret As Collection = New Collection
         Dim ComandoOut() As Byte
         Dim auxParam(0) As Byte
 
-        auxParam(0) = submap
+        auxParam(0) = localFirst
         ComandoOut = convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_LOCAL_PRIO_FIRST, UDP_SET, auxParam)
         add_Command_ZES22(ComandoOut)
 
@@ -1325,17 +1325,17 @@ err:
         On Error Resume Next
         Dim Ret As Collection = New Collection
         Dim ComandoOUT() As Byte
-        Dim auxIdVLANDatos() As Byte
+        Dim auxIdVLANAudio() As Byte
         Dim auxParam() As Byte
 
-        auxIdVLANDatos = BitConverter.GetBytes(id)
-        Array.Reverse(auxIdVLANDatos)
-        ReDim auxParam(auxIdVLANDatos.Length - 1)
-        Buffer.BlockCopy(auxIdVLANDatos, 0, auxParam, 0, auxIdVLANDatos.Length)
+        auxIdVLANAudio = BitConverter.GetBytes(id)
+        Array.Reverse(auxIdVLANAudio)
+        ReDim auxParam(auxIdVLANAudio.Length - 1)
+        Buffer.BlockCopy(auxIdVLANAudio, 0, auxParam, 0, auxIdVLANAudio.Length)
         ComandoOUT = convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_VLAN_AUDIO, UDP_SET, auxParam)
         add_Command_ZES22(ComandoOUT)
 
-        auxIdVLANDatos = Nothing
+        auxIdVLANAudio = Nothing
         auxParam = Nothing
         ComandoOUT = Nothing
         Ret.Add(ZES22_ERR_OK, "state")
@@ -2508,7 +2508,7 @@ err:
     ''' </summary>
     Private Sub procesa_ZES22_Mics_Info(ByVal Comando() As Byte)
         Dim cmdPtr As UInt16 = 8
-        Dim secPtr As UInt16
+        Dim zoneGroup As UInt16
         Dim secSize As UInt16 = 0
         Dim goodCmds As UInt16 = 0
         Dim devicesEnumerated As UInt16 = 0
@@ -2526,10 +2526,10 @@ err:
         Dim zonesSelection() As UInt16
         Dim actualZone As UInt16
 
-        Dim tmpPresentationFlag As Boolean
-        Dim tmpOpDoneFlag As Boolean
-        Dim tmpMessageDoneFlag As Boolean
-        Dim tmpStartedFlag As Boolean
+        Dim prevTalkRequest As Boolean
+        Dim prevVapOpRequest As Boolean
+        Dim prevEvRequest As Boolean
+        Dim prevGotWord As Boolean
 
 
         Dim talkRequestsListTmp() As Integer = {}
@@ -2632,9 +2632,9 @@ err:
                 ' Bit b of the zone word enables group b, and bit i of that group's byte selects
                 ' zone 1 + 8·b + i. Example: word &H0002 with group byte &H05 selects zones 9 and
                 ' 11. All 16 group bytes are consumed, whether or not their group is enabled.
-                For secPtr = 0 To 15
-                    If (actZonesWord And (1 << secPtr)) <> 0 Then
-                        actualZone = 1 + secPtr * 8
+                For zoneGroup = 0 To 15
+                    If (actZonesWord And (1 << zoneGroup)) <> 0 Then
+                        actualZone = 1 + zoneGroup * 8
                         For I = 0 To 7
                             If (Comando(cmdPtr) And (1 << I)) <> 0 Then
                                 ReDim Preserve zonesSelection(0 To zonesSelection.Length)
@@ -2651,12 +2651,11 @@ err:
 
                 With ZES22_Info.Mics.devices(goodCmds - 1)
                     ' Previous flags are saved before they are overwritten so that edges can be
-                    ' detected. tmpMessageDoneFlag holds the old evRequest and tmpOpDoneFlag the
-                    ' old vapOpRequest.
-                    tmpPresentationFlag = .talkRequest
-                    tmpOpDoneFlag = .vapOpRequest
-                    tmpMessageDoneFlag = .evRequest
-                    tmpStartedFlag = .gotWord
+                    ' detected.
+                    prevTalkRequest = .talkRequest
+                    prevVapOpRequest = .vapOpRequest
+                    prevEvRequest = .evRequest
+                    prevGotWord = .gotWord
                     .connected = True
                     .deviceUid = devUid
                     .deviceType = devType
@@ -2678,22 +2677,22 @@ err:
                     ' Talk, event and VAP requests are reported on a rising edge; word finished is
                     ' reported on the falling edge of gotWord. The lists hold 1-based sector
                     ' positions.
-                    If Not (tmpPresentationFlag) And .talkRequest Then
+                    If Not (prevTalkRequest) And .talkRequest Then
                         ReDim Preserve talkRequestsListTmp(talkRequestsListTmp.Length)
                         talkRequestsListTmp(talkRequestsListTmp.Length - 1) = goodCmds
                     End If
 
-                    If Not (tmpMessageDoneFlag) And .evRequest Then
+                    If Not (prevEvRequest) And .evRequest Then
                         ReDim Preserve evRequestsListTmp(evRequestsListTmp.Length)
                         evRequestsListTmp(evRequestsListTmp.Length - 1) = goodCmds
                     End If
 
-                    If Not (tmpOpDoneFlag) And .vapOpRequest Then
+                    If Not (prevVapOpRequest) And .vapOpRequest Then
                         ReDim Preserve vapRequestsListTmp(vapRequestsListTmp.Length)
                         vapRequestsListTmp(vapRequestsListTmp.Length - 1) = goodCmds
                     End If
 
-                    If tmpStartedFlag And Not (.gotWord) Then
+                    If prevGotWord And Not (.gotWord) Then
                         ReDim Preserve gotWordsListTmp(gotWordsListTmp.Length)
                         gotWordsListTmp(gotWordsListTmp.Length - 1) = goodCmds
                     End If
@@ -2840,7 +2839,7 @@ err:
     ''' False and the requested address.
     ''' </summary>
     Public Function foGetMicObject(ByVal addr As UInt16) As sMIC_STATUS
-        Dim btnIndex As Integer = 0
+        Dim devIndex As Integer = 0
         Dim found As Boolean = False
         Dim Ret As sMIC_STATUS = Nothing
 
@@ -2851,15 +2850,15 @@ err:
             Ret.deviceAddr = addr
             Ret.zonesSelection = Nothing
 
-            For btnIndex = 0 To ZES22_Info.Mics.devicesCount - 1
-                If ZES22_Info.Mics.devices(btnIndex).deviceAddr = addr Then
+            For devIndex = 0 To ZES22_Info.Mics.devicesCount - 1
+                If ZES22_Info.Mics.devices(devIndex).deviceAddr = addr Then
                     found = True
                     Exit For
                 End If
             Next
 
             If found Then
-                Ret = ZES22_Info.Mics.devices(btnIndex).Clone()
+                Ret = ZES22_Info.Mics.devices(devIndex).Clone()
             End If
         Catch ex As Exception
             Ret.connected = False
@@ -3267,7 +3266,7 @@ err:
     Private Sub procesa_ZES22_Info(ByVal Comando() As Byte)
         Dim n As UInt16
         Dim n1 As UInt16
-        Dim valueGPIO As UInt16
+        Dim bundleAddr As UInt16
         Dim BK(3) As Byte
         Dim nPtr As UInt16
         Dim GPIO_MASK As UInt16
@@ -3293,14 +3292,14 @@ err:
         ' The payload starts at offset 8. All offsets given below count from the start of the
         ' frame.
         For n = 0 To 3
-            valueGPIO = CUShort(Comando(nPtr) * 256 + Comando(nPtr + 1))
-            ZES22_Info.Cobranet.usCM2_TxBundle(n) = valueGPIO
+            bundleAddr = CUShort(Comando(nPtr) * 256 + Comando(nPtr + 1))
+            ZES22_Info.Cobranet.usCM2_TxBundle(n) = bundleAddr
             nPtr += 2
         Next
 
         For n = 0 To 7
-            valueGPIO = CUShort(Comando(nPtr) * 256 + Comando(nPtr + 1))
-            ZES22_Info.Cobranet.usCM2_RxBundle(n) = valueGPIO
+            bundleAddr = CUShort(Comando(nPtr) * 256 + Comando(nPtr + 1))
+            ZES22_Info.Cobranet.usCM2_RxBundle(n) = bundleAddr
             nPtr += 2
         Next
 
@@ -3789,12 +3788,12 @@ err:
         nPtr += 1
 
         'Prios Varios si tiene fw menor a 1.0.3
-        Dim j1, j2 As UInt64
+        Dim deviceVersion, minVersion As UInt64
         Dim ChBuf() As Char
         Dim Zi As Integer
 
-        j1 = 0
-        j2 = 0
+        deviceVersion = 0
+        minVersion = 0
 
         ' Fields from here on depend on the firmware version. This block compares versions by
         ' scanning characters: each digit multiplies the total by 10 and adds itself, and each dot
@@ -3805,10 +3804,10 @@ err:
 
         For Zi = 0 To ChBuf.Length - 1
             If (ChBuf(Zi) >= "0") And (ChBuf(Zi) <= "9") Then
-                j1 *= 10
-                j1 += Asc(ChBuf(Zi)) - &H30
+                deviceVersion *= 10
+                deviceVersion += Asc(ChBuf(Zi)) - &H30
             ElseIf ChBuf(Zi) = "." Then
-                j1 *= 100
+                deviceVersion *= 100
             End If
         Next
 
@@ -3816,16 +3815,16 @@ err:
 
         For Zi = 0 To ChBuf.Length - 1
             If (ChBuf(Zi) >= "0") And (ChBuf(Zi) <= "9") Then
-                j2 *= 10
-                j2 += Asc(ChBuf(Zi)) - &H30
+                minVersion *= 10
+                minVersion += Asc(ChBuf(Zi)) - &H30
             ElseIf ChBuf(Zi) = "." Then
-                j2 *= 100
+                minVersion *= 100
             End If
         Next
 
         ' Firmware 1.0.3 or later sends six bytes of RX priority settings at 1003–1008. For older
         ' firmware they are set to fixed defaults and no bytes are consumed.
-        If j1 >= j2 Then
+        If deviceVersion >= minVersion Then
             ZES22_Info.Prio.cobranet_prio_RX_habilitada = Comando(nPtr)
             nPtr += 1
 
@@ -3853,16 +3852,16 @@ err:
         End If
 
         ChBuf = ZES22_Info.Data.Version.Trim.ToCharArray
-        ' j1 still holds the device version from the scan above. Only j2 is recomputed, for
-        ' "1.0.4" (1000004).
+        ' deviceVersion still holds the device version from the scan above. Only minVersion is
+        ' recomputed, for "1.0.4" (1000004).
         ChBuf = "1.0.4".ToCharArray
-        j2 = 0
+        minVersion = 0
         For Zi = 0 To ChBuf.Length - 1
             If (ChBuf(Zi) >= "0") And (ChBuf(Zi) <= "9") Then
-                j2 *= 10
-                j2 += Asc(ChBuf(Zi)) - &H30
+                minVersion *= 10
+                minVersion += Asc(ChBuf(Zi)) - &H30
             ElseIf ChBuf(Zi) = "." Then
-                j2 *= 100
+                minVersion *= 100
             End If
         Next
 
@@ -3876,7 +3875,7 @@ err:
         If ZES22_Info.Cobranet.scCM2_outputGain.Length <> 16 Then ReDim ZES22_Info.Cobranet.scCM2_outputGain(15)
         ' Firmware 1.0.4 or later sends a 7-byte ASCII bootloader version, then 16 input and 16
         ' output CobraNet gains.
-        If j1 >= j2 Then
+        If deviceVersion >= minVersion Then
 
             bootloader_version = System.Text.Encoding.ASCII.GetString(Comando, nPtr, 7)
             nPtr += 7
@@ -4110,8 +4109,8 @@ err:
     ''' </summary>
     Friend Function convert_Command_To_ZES22_Protocol(ByVal Command As UInt16, ByVal RW As Byte, ByVal Param() As Byte) As Byte()
         Dim tempFull() As Byte
+        Dim SizeByteArray() As Byte
         Dim CommandByteArray() As Byte
-        Dim ParamByteArray() As Byte
         Dim temp_Header(5) As Byte
         Dim Comando As sZES22_Protocolo
         Dim Dato As UInt64
@@ -4137,21 +4136,21 @@ err:
         Comando.RW = RW
 
         'Create CommandByteArray
-        ParamByteArray = BitConverter.GetBytes(Command)
-        Array.Reverse(ParamByteArray)
+        CommandByteArray = BitConverter.GetBytes(Command)
+        Array.Reverse(CommandByteArray)
 
         'Create SizeByteArray
-        CommandByteArray = BitConverter.GetBytes(Comando.Size)
-        Array.Reverse(CommandByteArray)
+        SizeByteArray = BitConverter.GetBytes(Comando.Size)
+        Array.Reverse(SizeByteArray)
 
 
         ' The checksum is the byte sum of the length, the command, RW and every parameter byte,
         ' modulo 256. Example: SET_MUTE (&HFFDB) for output 2 muted has length 2 and params 02 01.
         ' The sum is 0+2+255+219+2+2+1 = 481, and 481 mod 256 = 225 (&HE1).
-        Dato = CommandByteArray(0)
+        Dato = SizeByteArray(0)
+        Dato += SizeByteArray(1)
+        Dato += CommandByteArray(0)
         Dato += CommandByteArray(1)
-        Dato += ParamByteArray(0)
-        Dato += ParamByteArray(1)
         Dato += Comando.RW
 
         'Copiamos la cabecera
@@ -4168,10 +4167,10 @@ err:
         Comando.CheckSum = CByte(Dato)
 
         'Preparamos el protocolo
-        temp_Header(0) = CommandByteArray(0)
-        temp_Header(1) = CommandByteArray(1)
-        temp_Header(2) = ParamByteArray(0)
-        temp_Header(3) = ParamByteArray(1)
+        temp_Header(0) = SizeByteArray(0)
+        temp_Header(1) = SizeByteArray(1)
+        temp_Header(2) = CommandByteArray(0)
+        temp_Header(3) = CommandByteArray(1)
         temp_Header(4) = Comando.RW
         temp_Header(5) = Comando.CheckSum
 
@@ -4188,8 +4187,8 @@ err:
 
         temp_Header = Nothing
         Comando = Nothing
-        ParamByteArray = Nothing
         CommandByteArray = Nothing
+        SizeByteArray = Nothing
     End Function
 
     ''' <summary>
