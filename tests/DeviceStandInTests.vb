@@ -46,15 +46,15 @@ Public Class DeviceStandInTests
         Dim file As String = IO.Path.GetTempFileName()
         zes.foSetGain(1, True, -30)
         Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Input(0).pGain = -30))
-        Assert.Equal(1, CInt(zes.foSetSaveFilePreset(file)("state")))
+        Assert.Equal(CInt(ZES22.ZES22_ERR_OK), CInt(zes.foSetSaveFilePreset(file)("state")))
         zes.foSetGain(1, True, -5)
         Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Input(0).pGain = -5))
-        Assert.Equal(1, CInt(zes.foSetLoadFilePreset(file)("state")))
+        Assert.Equal(CInt(ZES22.ZES22_ERR_OK), CInt(zes.foSetLoadFilePreset(file)("state")))
         Assert.True(FormMainDriver.WaitFor(Function() zes.Info.Input(0).pGain = -30 AndAlso unit.StartCount = 1))
 
         Dim other As ZES22 = Connect(New Unit("127.0.0.1", 0, "1.1.2", 4, 8))
         Dim inputs As Integer
-        Assert.Equal(2, CInt(other.foSetLoadFilePreset(file, inputs)("state")))
+        Assert.Equal(CInt(ZES22.ZES22_ERR_PARAM), CInt(other.foSetLoadFilePreset(file, inputs)("state")))
         Assert.Equal(2, inputs)
         IO.File.Delete(file)
     End Sub

@@ -262,8 +262,7 @@ Public Class Unit
         Next
         o = New List(Of Byte)
         W(Stations.Length) : W(StatusVersion) : Z(16)
-        Dim info As List(Of Byte) = Sector(1, o)
-        o = info
+        o = Sector(1, o)
         o.AddRange(sectors)
     End Sub
 

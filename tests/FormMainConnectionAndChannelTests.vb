@@ -1,10 +1,10 @@
 Imports System.Reflection
 
 ''' <summary>
-''' Jobs 3 to 7 (PLAN.md) through formMain against the device stand-in: connection, device
-''' information, input channel 2, output channel 2 and the model change.
+''' formMain against the device stand-in: connection, device information, input channel 2,
+''' output channel 2 and the model change.
 ''' </summary>
-Public Class Jobs9Tests
+Public Class FormMainConnectionAndChannelTests
 
     ''' <summary>What the user's hand raises on a control: a key press, a scroll or a double-click.</summary>
     Private Shared Sub Raise(ByVal c As Control, ByVal method As String, Optional ByVal e As EventArgs = Nothing)
@@ -16,7 +16,7 @@ Public Class Jobs9Tests
     End Function
 
     <Fact>
-    Public Sub Job3_ConnectByButtonAndEnter_InvalidIp_Disconnect_ClearList()
+    Public Sub ConnectByButtonAndEnter_InvalidIp_Disconnect_ClearList()
         Using started As New formMain("en-GB")
             started.Show()
             Assert.False(started.btnConnect.Enabled)
@@ -46,7 +46,7 @@ Public Class Jobs9Tests
     End Sub
 
     <Fact>
-    Public Sub Job4_DeviceInformationFollowsTheUnit()
+    Public Sub DeviceInformationFollowsTheUnit()
         Using d As New FormMainDriver()
             Dim f As formMain = d.Form, u As ZES22Device.Unit = d.Unit
             u.UserName = "oper"
@@ -70,7 +70,7 @@ Public Class Jobs9Tests
     End Sub
 
     <Fact>
-    Public Sub Job5_InputChannel2()
+    Public Sub InputChannel2ReachesTheUnit()
         Using d As New FormMainDriver()
             Dim f As formMain = d.Form, c As ZES22Device.Channel = d.Unit.Settings.Input(1)
             f.rbEntrada2.Checked = True
@@ -100,7 +100,7 @@ Public Class Jobs9Tests
     End Sub
 
     <Fact>
-    Public Sub Job6_OutputChannel2()
+    Public Sub OutputChannel2ReachesTheUnit()
         Using d As New FormMainDriver()
             Dim f As formMain = d.Form, c As ZES22Device.Channel = d.Unit.Settings.Output(1)
             f.rbSalida2.Checked = True
@@ -146,7 +146,7 @@ Public Class Jobs9Tests
     End Sub
 
     <Fact>
-    Public Sub Job7_ModelChange2x2To3x1()
+    Public Sub ModelChange2x2To3x1()
         Using d As New FormMainDriver(version:="1.1.0")
             Dim f As formMain = d.Form
             ' Cancelled, the confirmation puts the model in use back at once.

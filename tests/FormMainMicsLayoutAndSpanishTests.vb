@@ -1,4 +1,4 @@
-Public Class FormMainLayout2Tests
+Public Class FormMainMicsLayoutAndSpanishTests
 
     <Fact>
     Public Sub MicsTabHoldsEightWholeStationPanelsInsideTheTable()

@@ -1,8 +1,8 @@
 Imports System.Reflection
 Imports Microsoft.VisualBasic.PowerPacks
 
-''' <summary>Jobs 8-14 through formMain against the device stand-in.</summary>
-Public Class Jobs10Tests
+''' <summary>Routing, priority, network, GPIO, serial port and presets through formMain against the device stand-in.</summary>
+Public Class FormMainRoutingAndSettingsTests
 
     Private Shared Function Wait(ByVal condition As Func(Of Boolean)) As Boolean
         Return FormMainDriver.WaitFor(condition, 8000)
@@ -20,7 +20,7 @@ Public Class Jobs10Tests
     End Function
 
     <Fact>
-    Public Sub Job08SimpleRoutingSendsTheOutputDrawsTheArrowAndMapsACobraNetInput()
+    Public Sub SimpleRoutingSendsTheOutputDrawsTheArrowAndMapsACobraNetInput()
         Using d As FormMainDriver = Connect()
             Dim f As formMain = d.Form
             f.rbIN1.Checked = True
@@ -54,7 +54,7 @@ Public Class Jobs10Tests
     End Sub
 
     <Fact>
-    Public Sub Job09AdvancedMatrixAndCobraNetGridsWithTheClashWarning()
+    Public Sub AdvancedMatrixAndCobraNetGridsWithTheClashWarning()
         Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
             Dim f As formMain = d.Form
             Dim s As ZES22Device.Settings = d.Unit.Settings
@@ -95,7 +95,7 @@ Public Class Jobs10Tests
     End Sub
 
     <Fact>
-    Public Sub Job10PriorityControlsReachTheUnitAndComeBack()
+    Public Sub PriorityControlsReachTheUnitAndComeBack()
         Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
             Dim f As formMain = d.Form
             Dim s As ZES22Device.Settings = d.Unit.Settings
@@ -126,7 +126,7 @@ Public Class Jobs10Tests
     End Sub
 
     <Fact>
-    Public Sub Job11DataVlanWarnsOnceInFiveSecondsAudioVlanAsksForARestart()
+    Public Sub DataVlanWarnsOnceInFiveSecondsAudioVlanAsksForARestart()
         Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
             Dim f As formMain = d.Form
             Dim s As ZES22Device.Settings = d.Unit.Settings
@@ -148,7 +148,7 @@ Public Class Jobs10Tests
     End Sub
 
     <Fact>
-    Public Sub Job12GpioLine5AsAnActiveHighOutputShowsItsLiveLevel()
+    Public Sub GpioLine5AsAnActiveHighOutputShowsItsLiveLevel()
         Using d As FormMainDriver = Connect()
             Dim f As formMain = d.Form
             Dim s As ZES22Device.Settings = d.Unit.Settings
@@ -170,7 +170,7 @@ Public Class Jobs10Tests
     End Sub
 
     <Fact>
-    Public Sub Job13SerialPortSwitchesBetweenRs232AndRs485()
+    Public Sub SerialPortSwitchesBetweenRs232AndRs485()
         Using d As FormMainDriver = Connect()
             Dim f As formMain = d.Form
             f.TabControl1.SelectedTab = f.TabPageAdvanced
@@ -184,11 +184,11 @@ Public Class Jobs10Tests
     End Sub
 
     <Fact>
-    Public Sub Job14PresetFileWithModelCheckDefaultPresetFactoryAndReset()
+    Public Sub PresetFileWithModelCheckDefaultPresetFactoryAndReset()
         Using d As FormMainDriver = Connect(), a As New Answerer(d.Form)
             Dim f As formMain = d.Form
             Dim u As ZES22Device.Unit = d.Unit
-            Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "jobs10-" & Guid.NewGuid().ToString("N"))).FullName
+            Dim dir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "preset-" & Guid.NewGuid().ToString("N"))).FullName
             Dim file As String = IO.Path.Combine(dir, "preset.zes")
             u.Settings.PrioGain = -7
             Assert.True(Wait(Function() d.Zes.Info.Prio.gainPrio = -7))

@@ -1,8 +1,8 @@
 Imports System.IO
 Imports System.Reflection
 
-''' <summary>Jobs 16 (Mics tab), 18 (ADAU tool) and 2 (language); each test puts the thread culture back.</summary>
-Public Class Jobs11Tests
+''' <summary>The Mics tab, the ADAU tool and the language selector; each test puts the thread culture back.</summary>
+Public Class MicsAdauToolAndLanguageTests
     Implements IDisposable
 
     Private ReadOnly culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
