@@ -1510,7 +1510,7 @@ err:
         'Enable
         param_enable(0) = myCByte(enable)
 
-        ReDim paramToSend(param_id.Length + param_id.Length - 1)
+        ReDim paramToSend(param_id.Length + param_enable.Length - 1)
         Buffer.BlockCopy(param_id, 0, paramToSend, 0, param_id.Length)
         Buffer.BlockCopy(param_enable, 0, paramToSend, param_id.Length, param_enable.Length)
         ComandoOut = convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_BOOST, UDP_SET, paramToSend)
@@ -1545,7 +1545,7 @@ err:
         'Enable
         param_enable(0) = myCByte(enable)
 
-        ReDim paramToSend(param_id.Length + param_id.Length - 1)
+        ReDim paramToSend(param_id.Length + param_enable.Length - 1)
         Buffer.BlockCopy(param_id, 0, paramToSend, 0, param_id.Length)
         Buffer.BlockCopy(param_enable, 0, paramToSend, param_id.Length, param_enable.Length)
         ComandoOut = convert_Command_To_ZES22_Protocol(ZES22_COMMAND_SET_ATT, UDP_SET, paramToSend)
